@@ -1,0 +1,461 @@
+Imports System.Runtime.InteropServices
+Imports System.Drawing.Printing
+
+Partial Public Class Application
+    Inherits UserControl
+
+    ''' <summary>
+    ''' Shapes PG's text for right-to-left display, collects one font entry per output character,
+    ''' and passes text, entries and alignment to a script through the CATIA SystemService.
+    ''' </summary>
+    Private Sub KB(sender As Object, e As EventArgs) Handles CG.Click
+        '========================== خروجی بی آر دی =============================
+        On Error Resume Next
+
+        ' Under On Error Resume Next nothing throws. Err is cleared first so the check below
+        ' reflects only the ActiveDocument access, and later calls fail without notice.
+        Err.Clear()
+        Dim DYDoc As Object = DK.ActiveDocument
+
+        If Err.Number <> 0 Then
+            MessageBox.Show(LF("0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+
+        Dim SH = DYDoc.Sheets.ActiveSheet
+        ' Err was 0 after the previous check, so a nonzero value here comes from the ActiveSheet
+        ' access.
+        If Err.Number <> 0 Then
+            MessageBox.Show(LF("ksGhmWaPBSWtUV/lvDX2urqJgq8xBxNOqllok+n2vTiaBcbL96Hnrj7zpYQpTkxB", "MelveNor") & vbCrLf & _
+                            LF("R71bup5u6t2rrNbXB9vNOs3FdyAXHR6GwhsaAd3Lwjdvjop1eISqdjdyZQfuVeX5", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
+            Exit Sub
+        End If
+
+        Dim DAT = ""
+        Dim HRF = ""
+        Dim SM
+        Dim U1Store = ""
+        Dim BIS = ""
+        Dim UnShaped = ""
+        Dim Shaped = ""
+        Dim GHRF1 = ""
+        Dim PHRF1 = ""
+
+        Dim GHRF As Short = 0
+        Dim PER As Short = 0
+        Dim NXT As Short = 0
+        Dim LTR As Short
+
+        Dim FPSFR(0) As FontProperty
+        Dim FPSFS(0) As FontProperty
+
+        Dim i As Short
+        Dim HC As Short = 0
+
+        Dim asArray() As String = PG.Lines()
+        For Each n As String In asArray
+            DAT = n
+
+            LTR = n.Length
+
+            ' Walks each line from its last character to its first, so PHRF1 is built in reverse
+            ' logical order. HC is the offset of the line's first character in PG's text.
+            For LTR1 As Short = HC + LTR - 1 To HC Step -1
+                ' Each character is selected before DP() is called, so every font entry added to
+                ' FPSFR or FPSFS belongs to the character selected at that moment.
+                PG.SelectionStart = LTR1
+                PG.SelectionLength = 1
+                HRF = PG.SelectedText
+                SM = JK(HRF)
+
+                If Not JR.Contains(SM) Then
+
+                    If SM = "0020" Then
+
+                        If U1Store = "" Then
+                            PHRF1 = PHRF1 & HRF
+
+                            ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                            FPSFR(UBound(FPSFR)) = DP()
+                        Else
+
+                            ' Mid is 1-based, so Mid(n, LTR1 - HC, 1) is the character just before
+                            ' LTR1 in logical order. The check keeps that position inside the
+                            ' line.
+                            If LTR1 > HC Then
+                                BIS = Mid(n, LTR1 - HC, 1)
+                                UnShaped = JK(BIS)
+
+                                ' A space next to a joining letter ends the buffered run. A space
+                                ' inside a run stays with it.
+                                If JR.Contains(UnShaped) = True Then
+                                    ' bis hroof düroost gharar nadarand aser bein eeno bez ba fasele bashand bayad be ham nadanand
+
+                                    PHRF1 = PHRF1 & U1Store & HRF
+                                    U1Store = ""
+
+                                    'تاحدودی باید چاک زده شود تا این ایتم نخست که ضحیم بوده ازجایش حرکت کند
+                                    Array.Reverse(FPSFS, 1, UBound(FPSFS))
+                                    For idx As Integer = 1 To UBound(FPSFS)
+                                        ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                                        FPSFR(UBound(FPSFR)) = FPSFS(idx)
+                                    Next
+                                    ReDim FPSFS(0)
+
+                                    ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                                    FPSFR(UBound(FPSFR)) = DP()
+                                Else
+                                    ' Runs of characters outside JR are buffered by prepending,
+                                    ' which keeps them in logical left-to-right order inside the
+                                    ' reversed output. Scanning "12" backwards gives "2", then
+                                    ' "12".
+                                    U1Store = HRF & U1Store
+
+                                    ReDim Preserve FPSFS(UBound(FPSFS) + 1)
+                                    FPSFS(UBound(FPSFS)) = DP()
+                                End If
+                            Else
+                                U1Store = HRF & U1Store
+
+                                ReDim Preserve FPSFS(UBound(FPSFS) + 1)
+                                FPSFS(UBound(FPSFS)) = DP()
+                            End If
+
+                        End If
+
+                    Else
+                        U1Store = HRF & U1Store
+
+                        ReDim Preserve FPSFS(UBound(FPSFS) + 1)
+                        FPSFS(UBound(FPSFS)) = DP()
+                    End If
+
+                Else
+
+                    If Not OT.Contains(SM) Then
+                        ' With NW = 0 only U1 (no joining previous) or U2 (joining previous) is
+                        ' used. With NW = 1, PER and NXT pick U1 (neither), U2 (previous only), U3
+                        ' (next only) or U4 (both). UW is read at SM's index in JR, so both tables
+                        ' must keep the same order.
+                        Select Case LTR1
+                            Case HC
+                                ' A one-character line matches this first Case and keeps its
+                                ' unshaped character.
+                                If LTR > 1 Then
+                                    PER = 0
+                                    NXT = JT(DAT, LTR1 - HC + 1, "Next")
+
+                                    ' Conditions for code to check is it Zi or Yku.
+                                    GHRF = UW(Array.IndexOf(JR, SM)).NW
+                                    '=============================================
+                                    If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+
+                                    If GHRF = 1 Then
+                                        If NXT = 1 Then
+                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U3)
+                                        Else
+                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                        End If
+                                    End If
+                                End If
+
+                            ' The last character has no next neighbour, so NXT is forced to 0.
+                            Case HC + LTR - 1
+                                If LTR > 1 Then
+                                    PER = JT(DAT, LTR1 - HC + 1, "Perv")
+                                    NXT = 0
+                                    GHRF = UW(Array.IndexOf(JR, SM)).NW
+
+                                    If PER = 0 Then
+                                        If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+
+                                        If GHRF = 1 Then
+                                            If NXT = 1 Then
+                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U3)
+                                            Else
+                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                            End If
+                                        End If
+                                    End If
+
+                                    If PER = 1 Then
+                                        If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                        If GHRF = 1 Then
+                                            If NXT = 1 Then
+                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U4)
+                                            Else
+                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                            End If
+                                        End If
+                                    End If
+                                End If
+
+                            Case Else
+                                PER = JT(DAT, LTR1 - HC + 1, "Perv")
+                                NXT = JT(DAT, LTR1 - HC + 1, "Next")
+                                ' Conditions for code to check is it Zi or Yku.
+                                GHRF = UW(Array.IndexOf(JR, SM)).NW
+                                If PER = 0 Then
+                                    If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+
+                                    If GHRF = 1 Then
+                                        If NXT = 1 Then
+                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U3)
+                                        Else
+                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                        End If
+                                    End If
+                                End If
+
+                                If PER = 1 Then
+                                    If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+
+                                    If GHRF = 1 Then
+                                        If NXT = 1 Then
+                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U4)
+                                        Else
+                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                        End If
+                                    End If
+                                End If
+                        End Select
+
+                    Else
+                        If SM = "064B" Or SM = "064C" Or SM = "064D" Or
+                      SM = "064E" Or SM = "064F" Or SM = "0650" Or
+                      SM = "E823" Or SM = "E824" Or SM = "E827" Or
+                        SM = "E820" Or SM = "E821" Or SM = "E826" Then
+
+                            If LTR1 > HC Then
+
+                                BIS = Mid(n, LTR1 - HC, 1)
+                                UnShaped = JK(BIS)
+
+                                ' A mark directly after shadda (0651) becomes one combined glyph.
+                                ' LTR1 is lowered so the next step skips the shadda already used.
+                                If UnShaped = "0651" Then
+
+                                    Select Case SM
+                                        Case "064B" 'فتحتین
+                                            HRF = MU("E818")
+                                            LTR1 = LTR1 - 1
+                                        Case "064C" 'ضمتین
+                                            HRF = MU("FC5E")
+                                            LTR1 = LTR1 - 1
+                                        Case "064D" 'کسرتین
+                                            HRF = MU("FC5F")
+                                            LTR1 = LTR1 - 1
+                                        Case "064E" 'فتحه
+                                            HRF = MU("FC60")
+                                            LTR1 = LTR1 - 1
+                                        Case "064F" 'ضمه
+                                            HRF = MU("FC61")
+                                            LTR1 = LTR1 - 1
+                                        Case "0650" 'کسره
+                                            HRF = MU("FC62")
+                                            LTR1 = LTR1 - 1
+
+                                        Case "E823" 'فتحتین بلند
+                                            HRF = MU("E82A")
+                                            LTR1 = LTR1 - 1
+                                        Case "E824" 'ضمتین بلند 
+                                            HRF = MU("E82B")
+                                            LTR1 = LTR1 - 1
+                                        Case "E827" 'کسرتین بلند 
+                                            HRF = MU("E82D")
+                                            LTR1 = LTR1 - 1
+                                        Case "E820" 'فتحه بلند
+                                            HRF = MU("E828")
+                                            LTR1 = LTR1 - 1
+                                        Case "E821" 'ضمه بلند
+                                            HRF = MU("E829")
+                                            LTR1 = LTR1 - 1
+                                        Case "E826" 'کسره بلند
+                                            HRF = MU("E82C")
+                                            LTR1 = LTR1 - 1
+                                    End Select
+
+                                End If
+                            End If
+
+                        End If
+                    End If
+
+                    'Lam Aleft Checker
+                    SM = JK(HRF)
+
+                    ' Lam followed by one of these alef final forms becomes a single lam-alef
+                    ' glyph. JT at the lam's position picks the isolated or final ligature, and
+                    ' LTR1 is lowered to skip the lam.
+                    If SM = "FE82" Or SM = "FE84" Or SM = "FE88" Or SM = "FE8E" Then
+                        If LTR1 > HC Then
+
+                            BIS = Mid(n, LTR1 - HC, 1)
+                            UnShaped = JK(BIS)
+
+                            If UnShaped = "0644" Or UnShaped = "FEDD" Then
+                                Select Case SM
+                                    Case "FE82"
+                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = MU("FEF5")
+                                        Else
+                                            HRF = MU("FEF6")
+                                        End If
+                                        LTR1 = LTR1 - 1
+                                    Case "FE84"
+                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = MU("FEF7")
+                                        Else
+                                            HRF = MU("FEF8")
+                                        End If
+                                        LTR1 = LTR1 - 1
+                                    Case "FE88"
+                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = MU("FEF9")
+                                        Else
+                                            HRF = MU("FEFA")
+                                        End If
+                                        LTR1 = LTR1 - 1
+                                    Case "FE8E"
+                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = MU("FEFB")
+                                        Else
+                                            HRF = MU("FEFC")
+                                        End If
+                                        LTR1 = LTR1 - 1
+
+                                End Select
+                            End If
+
+                        End If
+                    End If
+
+                    SM = JK(HRF)
+                    ' Final heh after two lams becomes FDF2 only when the farther lam has no
+                    ' joining predecessor. LTR1 drops by 2 to skip both lams, and the LTR1 - 1 >
+                    ' HC test keeps the second lookback inside the line.
+                    If SM = "FEEA" Then
+                        If LTR1 > HC Then
+
+                            BIS = Mid(n, LTR1 - HC, 1)
+                            UnShaped = JK(BIS)
+
+                            If UnShaped = "0644" Or UnShaped = "FEDD" Then
+                                If LTR1 - 1 > HC Then
+                                    BIS = Mid(n, LTR1 - HC - 1, 1)
+                                    UnShaped = JK(BIS)
+
+                                    If UnShaped = "0644" Or UnShaped = "FEDD" Then
+                                        If JT(DAT, LTR1 - HC - 1, "Perv") = 0 Then
+                                            HRF = MU("FDF2")
+                                            LTR1 = LTR1 - 2
+                                        End If
+                                    End If
+                                End If
+                            End If
+
+                        End If
+                    End If
+
+                    ' Flushes any buffered run before the shaped character, because in reverse
+                    ' order those buffered characters come later in the line.
+                    If U1Store = "" Then
+                        PHRF1 = PHRF1 & HRF
+
+                        ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                        FPSFR(UBound(FPSFR)) = DP()
+                    Else
+                        PHRF1 = PHRF1 & U1Store & HRF
+                        U1Store = ""
+
+                        'تاحدودی باید چاک زده شود تا این ایتم نخست که ضحیم بوده ازجایش حرکت کند
+                        Array.Reverse(FPSFS, 1, UBound(FPSFS))
+                        For idx As Integer = 1 To UBound(FPSFS)
+                            ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                            FPSFR(UBound(FPSFR)) = FPSFS(idx)
+                        Next
+                        ReDim FPSFS(0)
+
+                        ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                        FPSFR(UBound(FPSFR)) = DP()
+                    End If
+
+                End If
+
+            Next
+
+            ' Characters still buffered when the line's first character is reached are flushed
+            ' before the line break.
+            If U1Store <> "" Then
+
+                PHRF1 = PHRF1 & U1Store
+                U1Store = ""
+
+
+                Array.Reverse(FPSFS, 1, UBound(FPSFS))
+                For idx As Integer = 1 To UBound(FPSFS)
+                    ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+                    FPSFR(UBound(FPSFR)) = FPSFS(idx)
+                Next
+                ReDim FPSFS(0)
+
+            End If
+
+            PHRF1 = PHRF1 & vbLf
+
+            ' RichTextBox keeps each line break as one character, so the next line starts LTR + 1
+            ' characters further on.
+            HC = HC + LTR + 1
+
+            ' The line break gets its own font entry, copied from the one before it when one
+            ' exists, so after index 0 FPSFR keeps one entry per output character.
+            ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+
+            If UBound(FPSFR) > 1 Then
+                FPSFR(UBound(FPSFR)) = FPSFR(UBound(FPSFR) - 1)
+            End If
+        Next
+
+        ' Drops the vbLf added after the last line.
+        PHRF1 = Mid(PHRF1, 1, PHRF1.Length - 1)
+
+        Dim RestoreArg(2) As Object
+
+        RestoreArg(0) = PHRF1
+
+        ' The last FPSFR entry belongs to that dropped vbLf and is not copied.
+        Dim FPS(UBound(FPSFR) - 1) As Object
+        For i = 0 To UBound(FPSFR) - 1
+            FPS(i) = FPSFR(i)
+        Next
+
+        RestoreArg(1) = FPS
+
+        ' SelectionAlignment is read from the selection the loop left behind, which is the last
+        ' character it selected.
+        If PG.SelectionAlignment = HorizontalAlignment.Left Then RestoreArg(2) = "Left"
+        If PG.SelectionAlignment = HorizontalAlignment.Center Then RestoreArg(2) = "Center"
+        If PG.SelectionAlignment = HorizontalAlignment.Right Then RestoreArg(2) = "Right"
+
+        ' RestoreArg is wrapped in a one-element array so the script gets text, font entries and
+        ' alignment as a single argument.
+        Dim CMD(0) As Object
+        CMD(0) = RestoreArg
+
+        Dim SS As Object = DK.SystemService
+
+        Dim OK1 As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
+        Dim OK2 As String = LF("tE24MBsd9W7pcQ0mCLRz1A==", "MelveNor")
+
+        SS.ExecuteScript(LM, 1, OK1, OK2, CMD)
+
+        MessageBox.Show(LF("utPjnEv8j3NyojZeZ+W2bg==", "MelveNor"), LF("utPjnEv8j3NyojZeZ+W2bg==", "MelveNor"), _
+                        MessageBoxButtons.OK, MessageBoxIcon.Information)
+
+        ' Drops the local references to the document and sheet COM objects.
+        DYDoc = Nothing
+        SH = Nothing
+
+    End Sub
+
+End Class
