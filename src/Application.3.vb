@@ -91,7 +91,7 @@ Partial Public Class Application
         If e.Control Then
             Select Case e.KeyCode
                 Case Keys.B
-                    WJ_Click(sender, e)
+                    WJ.PerformClick()
                     If Not PG.SelectionFont.Bold Then
                         WJ.Checked = False
                     Else
@@ -100,7 +100,7 @@ Partial Public Class Application
                     e.SuppressKeyPress = True
 
                 Case Keys.I
-                    QL_Click(sender, e)
+                    QL.PerformClick()
 
                     If Not PG.SelectionFont.Italic Then
                         QL.Checked = False
@@ -110,7 +110,7 @@ Partial Public Class Application
                     e.SuppressKeyPress = True
 
                 Case Keys.U
-                    FS_Click(sender, e)
+                    FS.PerformClick()
 
                     If Not PG.SelectionFont.Underline Then
                         FS.Checked = False
@@ -135,6 +135,37 @@ Partial Public Class Application
 
     Private Sub PG_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PG.KeyUp
         NK()
+    End Sub
+
+    ''' <summary>
+    ''' Shows the current keyboard input language in the status label.
+    ''' </summary>
+    Private Sub NK()
+        JF.Text = InputLanguage.CurrentInputLanguage.LayoutName
+    End Sub
+
+    ''' <summary>
+    ''' TE, NI and VC align the selection left, right and centre, and check only their own button.
+    ''' </summary>
+    Private Sub TE(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HP.Click
+        PG.SelectionAlignment = HorizontalAlignment.Left
+        HP.Checked = True
+        LO.Checked = False
+        QD.Checked = False
+    End Sub
+
+    Private Sub NI(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LO.Click
+        PG.SelectionAlignment = HorizontalAlignment.Right
+        HP.Checked = False
+        LO.Checked = True
+        QD.Checked = False
+    End Sub
+
+    Private Sub VC(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QD.Click
+        PG.SelectionAlignment = HorizontalAlignment.Center
+        HP.Checked = False
+        LO.Checked = False
+        QD.Checked = True
     End Sub
 
     ''' <summary>
@@ -438,7 +469,7 @@ Partial Public Class Application
         Try
             ' Both list entries are removed only after the delete succeeds, and at the same index,
             ' which keeps the lists aligned.
-            IO.File.Delete(deLine)
+            System.IO.File.Delete(deLine)
             Dim i As Integer = HI.SelectedIndex
             HI.Items.RemoveAt(i)
             FileNameList.Items.RemoveAt(i)
@@ -481,6 +512,87 @@ Partial Public Class Application
         ' font the user had.
         PG.SelectionFont = SlectFont
         PG.Focus()
+    End Sub
+
+    ' Each symbol button inserts its symbol, a code of the VR table, at the caret.
+    Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
+        InsertSymbolText(CStr(&H2300))
+    End Sub
+
+    Private Sub ToolStripButton3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton3.Click
+        InsertSymbolText(CStr(&H2316))
+    End Sub
+
+    Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
+        InsertSymbolText(CStr(&H00B1))
+    End Sub
+
+    Private Sub ToolStripButton5_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton5.Click
+        InsertSymbolText(CStr(&H00B0))
+    End Sub
+
+    Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
+        InsertSymbolText(CStr(&H00B5))
+    End Sub
+
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
+        InsertSymbolText(CStr(&H2220))
+    End Sub
+
+    Private Sub ToolStripButton8_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton8.Click
+        InsertSymbolText(CStr(&H25EF))
+    End Sub
+
+    Private Sub ToolStripButton9_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton9.Click
+        InsertSymbolText(CStr(&H233E))
+    End Sub
+
+    Private Sub ToolStripButton13_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton13.Click
+        InsertSymbolText(CStr(&H22A5))
+    End Sub
+
+    Private Sub ToolStripButton14_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton14.Click
+        InsertSymbolText(CStr(&H232F))
+    End Sub
+
+    Private Sub ToolStripButton15_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton15.Click
+        InsertSymbolText(CStr(&H2330))
+    End Sub
+
+    Private Sub ToolStripButton16_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton16.Click
+        InsertSymbolText(CStr(&H2500))
+    End Sub
+
+    Private Sub ToolStripButton17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton17.Click
+        InsertSymbolText(CStr(&H23E5))
+    End Sub
+
+    Private Sub ToolStripButton18_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton18.Click
+        InsertSymbolText(CStr(&H24BA))
+    End Sub
+
+    Private Sub ToolStripButton19_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton19.Click
+        InsertSymbolText(CStr(&H24BB))
+    End Sub
+
+    Private Sub ToolStripButton20_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton20.Click
+        InsertSymbolText(CStr(&H24C1))
+    End Sub
+
+    Private Sub ToolStripButton21_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton21.Click
+        InsertSymbolText(CStr(&H24C2))
+    End Sub
+
+    Private Sub ToolStripButton22_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton22.Click
+        InsertSymbolText(CStr(&H24C5))
+    End Sub
+
+    Private Sub ToolStripButton23_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton23.Click
+        InsertSymbolText(CStr(&H24C8))
+    End Sub
+
+    Private Sub ToolStripButton24_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton24.Click
+        InsertSymbolText(CStr(&H2104))
     End Sub
 
     ''' <summary>

@@ -445,7 +445,7 @@ Partial Class Application
         'HI
         '
         Me.HI.FormattingEnabled = True
-        Me.HI.Items.AddRange(New Object() {"""--< No Selection >--"""})
+        Me.HI.Items.AddRange(New Object() {"--< No Selection >--"})
         Me.HI.Location = New System.Drawing.Point(79, 2)
         Me.HI.Name = "HI"
         Me.HI.RightToLeft = System.Windows.Forms.RightToLeft.Yes
@@ -1181,7 +1181,7 @@ Partial Class Application
         'FileNameList
         '
         Me.FileNameList.FormattingEnabled = True
-        Me.FileNameList.Items.AddRange(New Object() {"""--< No Selection >--"""})
+        Me.FileNameList.Items.AddRange(New Object() {"--< No Selection >--"})
         Me.FileNameList.Location = New System.Drawing.Point(351, 298)
         Me.FileNameList.Name = "FileNameList"
         Me.FileNameList.Size = New System.Drawing.Size(58, 30)
@@ -1256,9 +1256,8 @@ Partial Class Application
         Me.Controls.Add(Me.PG)
         Me.Controls.Add(Me.ToolStrip2)
         Me.Controls.Add(Me.ToolStrip1)
-        Me.MaximumSize = New System.Drawing.Size(1, 1)
         Me.Name = "Application"
-        Me.Size = New System.Drawing.Size(1, 1)
+        Me.Size = New System.Drawing.Size(600, 265)
         Me.ToolStrip1.ResumeLayout(False)
         Me.ToolStrip1.PerformLayout()
         Me.ToolStrip2.ResumeLayout(False)

@@ -4,8 +4,7 @@ Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.IO.Compression
 Imports Microsoft.Win32
 
-<System.Runtime.InteropServices.ClassInterface(System.Runtime.InteropServices.ClassInterfaceType.None), _
-Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated(), _
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated(), _
 ComClass()> _
 Partial Public Class Application
     Inherits System.Windows.Forms.UserControl
@@ -18,6 +17,18 @@ Partial Public Class Application
     ''' </summary>
     Public Sub New()
         InitializeComponent()
+    End Sub
+
+    ''' <summary>
+    ''' Connects the control to its host. When CATIA can't be had DK stays Nothing, and Create, Apply
+    ''' and Select Text For Edit show their "no document" message.
+    ''' </summary>
+    Private Sub Application_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
+        On Error Resume Next
+        HI.SelectedIndex = 0
+        LM = My.Application.Info.DirectoryPath
+        TC = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        DK = CreateObject("CATIA.Application")
     End Sub
 
     'UserControl overrides dispose to clean up the component list.

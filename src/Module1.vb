@@ -830,6 +830,43 @@ Module Module1
             Return Image.FromStream(ms)
         End Using
     End Function
+    ''' <summary>
+    ''' The code of the first character of TX as 4 upper-case hex digits, the form the tables hold.
+    ''' </summary>
+    Function JK(ByVal TX As String) As String
+        Return Hex(AscW(TX)).PadLeft(4, "0"c)
+    End Function
+    Function MU(ByVal CO As String) As String
+        Return ChrW(CInt("&H" & CO))
+    End Function
+    ''' <summary>
+    ''' 1 when the nearest character before ("Perv") or after ("Next") the 1-based position PS of LN,
+    ''' harakat marks passed over, joins the letter at PS; else 0.
+    ''' </summary>
+    Function JT(ByVal LN As String, ByVal PS As Integer, ByVal DR As String) As Short
+        Dim ST As Integer = If(DR = "Perv", -1, 1)
+        Dim IX As Integer = PS + ST
+        Do While IX >= 1 And IX <= LN.Length
+            Dim CD As String = JK(Mid(LN, IX, 1))
+            If CD = "0640" Then Return 1
+            If Not OT.Contains(CD) Or CD = "0621" Or CD = "060C" Then
+                If Not JR.Contains(CD) Or OT.Contains(CD) Then Return 0
+                If DR = "Perv" Then Return UW(Array.IndexOf(JR, CD)).NW
+                Return 1
+            End If
+            IX += ST
+        Loop
+        Return 0
+    End Function
+    ''' <summary>
+    ''' The family name of a font as CATIA names it, without its " (TrueType)" or " (OpenType)" suffix.
+    ''' </summary>
+    Function QN(ByVal NM As String) As String
+        For Each SF As String In {" (TrueType)", " (OpenType)"}
+            If NM.EndsWith(SF) Then Return NM.Substring(0, NM.Length - SF.Length)
+        Next
+        Return NM
+    End Function
     Function LF(ByVal KO As String, ByVal EV As String) As String
         Dim AR As New RijndaelManaged
         Dim WDJ As New MD5CryptoServiceProvider

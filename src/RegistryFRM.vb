@@ -1,0 +1,3 @@
+Public Class RegistryFRM
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,90 @@
+Imports System.IO
+Imports CatiaStandIn
+
+Public Class CatiaTests
+    Inherits HostedControl
+
+    Private Shared Function Codes(ByVal text As String) As String
+        Return String.Join(" ", text.Select(Function(c) AscW(c).ToString("X4")))
+    End Function
+
+    <Fact>
+    Public Sub LoadConnectsToCatiaAndShowsTheWholeControl()
+        Assert.IsType(Of CatiaApplication)(TALNORA.Module1.DK)
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), TALNORA.Module1.TC)
+        Assert.Equal("--< No Selection >--", control.HI.Text)
+        Assert.True(control.ClientRectangle.Contains(control.Panel1.Bounds))
+        Assert.True(control.ClientRectangle.Contains(control.StatusStrip1.Bounds))
+    End Sub
+
+    <Fact>
+    Public Sub CreateSendsShapedRightToLeftLinesWithOneFontEntryACharacter()
+        ' Kaf, teh, alef, beh with kasra, a space, a digit run, a lam-alef; then seen and alef.
+        control.PG.Text = "کتابِ 12 لا" & vbLf & "سا"
+        For Each bold In {3, 6}
+            SelectText(bold, 1)
+            control.WJ.PerformClick()
+        Next
+        control.PG.SelectAll()
+        control.QD.PerformClick()
+
+        Assert.Equal({"utPjnEv8j3NyojZeZ+W2bg=="}, Drive(Sub() control.CG.PerformClick()))
+
+        Dim scriptCall = Assert.Single(Catia.SystemService.Calls)
+        Assert.Equal(Path.GetDirectoryName(GetType(TALNORA.Application).Assembly.Location), scriptCall(0))
+        Dim args = CType(CType(scriptCall(4), Object())(0), Object())
+        ' Lam-alef isolated, space, "12", space, kasra, beh isolated, alef final, teh medial, kaf initial.
+        Assert.Equal("FEFB 0020 0031 0032 0020 0650 0628 FE8E FE98 FB90 000A FE8E FEB3", Codes(CStr(args(0))))
+        Dim fonts = CType(args(1), Object())
+        Assert.Equal(14, fonts.Length)
+        ' Beh (PG 3) is the 7th character sent, and "1" (PG 6) the 3rd.
+        Assert.Equal("0010001000000", String.Concat(fonts.Skip(1).Select(Function(f) CType(f, TALNORA.FontProperty).XC)))
+        Assert.Equal("Center", args(2))
+    End Sub
+
+    <Fact>
+    Public Sub CreateWithoutADrawingShowsTheMessageAndRunsNoScript()
+        control.PG.Text = "ب"
+        Catia.OpenDocument = Nothing
+        Assert.Equal({"0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8="}, Drive(Sub() control.CG.PerformClick()))
+        Catia.OpenDocument = New Document()
+        Assert.StartsWith("ksGhmWaPBSWtUV", Assert.Single(Drive(Sub() control.CG.PerformClick())))
+        Assert.Empty(Catia.SystemService.Calls)
+    End Sub
+
+    <Fact>
+    Public Sub ApplyAndSelectForEditNeedOneSelectedText()
+        control.PG.Text = "ب"
+        Dim selection = Catia.ActiveDocument.Selection
+        For Each button In {control.GJ, control.PU}
+            selection.Items.Clear()
+            Assert.Equal({"H4XaqxwYi+q0V0YJcZ3talgmRrGzernfXn3pPaowxkjfu/yHafB4a2T15ZnGhGgXCZrzB0Tk3nvLV9OW/ZFekw=="}, Drive(Sub() button.PerformClick()))
+            selection.Items.AddRange({New TextElement("a", "Arial", 3.5), New TextElement("b", "Arial", 3.5)})
+            Assert.Equal({"WzUu0xwefcPIrhxMZF2ccBSN02wdKOVBz2g6fD3/L3g="}, Drive(Sub() button.PerformClick()))
+        Next
+        Assert.Empty(Catia.SystemService.Calls)
+        Assert.Equal("ب", control.PG.Text)
+    End Sub
+
+    <Fact>
+    Public Sub KSReadsACharacterOfADrawingText()
+        Dim text As New TextElement("ab", "Arial", 3.5)
+        text.Fonts(1) = New CharacterFont With {.Name = "Tahoma (TrueType)", .Size = 2.5, .Bold = True, .Underline = True}
+
+        Dim entry = control.KS(text, 2)
+
+        Assert.Equal({"Tahoma", "10", "1", "0", "1"}, {entry.BM, CStr(entry.RF), entry.XC, entry.FV, entry.UP})
+        Assert.Equal("Arial", control.KS(New TextElement("a", "Arial (OpenType)", 1), 1).BM)
+    End Sub
+
+    <Fact>
+    Public Sub DPReadsTheSelectedCharacterOfPG()
+        control.PG.Text = "abc"
+        control.PG.Select(1, 1)
+        control.PG.SelectionFont = New Font(control.PG.Font.FontFamily, 10.5, FontStyle.Italic Or FontStyle.Underline)
+
+        Dim entry = control.DP()
+
+        Assert.Equal({control.PG.SelectionFont.Name, "10", "0", "1", "1"}, {entry.BM, CStr(entry.RF), entry.XC, entry.FV, entry.UP})
+    End Sub
+End Class

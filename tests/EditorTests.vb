@@ -1,0 +1,158 @@
+Imports System.IO
+
+Public Class EditorTests
+    Inherits HostedControl
+
+    Private Function StyleAt(ByVal index As Integer) As FontStyle
+        SelectText(index, 1)
+        Return control.PG.SelectionFont.Style
+    End Function
+
+    <Fact>
+    Public Sub BoldItalicUnderlineStyleTheSelectionByButtonAndKey()
+        control.PG.Text = "abcdef"
+        SelectText(0, 2)
+        control.WJ.PerformClick()
+        SelectText(2, 2)
+        control.QL.PerformClick()
+        SelectText(4, 2)
+        control.FS.PerformClick()
+
+        ' A key acts on one character here: Mono reports no SelectionFont for several characters
+        ' restyled one by one, and the key handler reads it.
+        SelectText(1, 1)
+        Press(Keys.Control Or Keys.B)
+        Assert.False(control.WJ.Checked)
+        SelectText(2, 1)
+        Press(Keys.Control Or Keys.U)
+        Assert.True(control.FS.Checked)
+        SelectText(3, 1)
+        Press(Keys.Control Or Keys.I)
+        Assert.False(control.QL.Checked)
+
+        Assert.Equal({FontStyle.Bold, FontStyle.Regular, FontStyle.Italic Or FontStyle.Underline, FontStyle.Regular, FontStyle.Underline, FontStyle.Underline},
+                     Enumerable.Range(0, 6).Select(AddressOf StyleAt).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub AlignmentButtonsAndKeysAlignAndCheckOnlyTheirOwnButton()
+        control.PG.Text = "abc"
+        control.PG.SelectAll()
+        Dim buttons = {control.HP, control.QD, control.LO}
+        For Each step1 In {(Sub() control.QD.PerformClick(), 1), (Sub() control.HP.PerformClick(), 0), (Sub() control.LO.PerformClick(), 2),
+                           (Sub() Press(Keys.Control Or Keys.E), 1), (Sub() Press(Keys.Control Or Keys.L), 0), (Sub() Press(Keys.Control Or Keys.R), 2)}
+            step1.Item1()
+            Dim alignments = {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}
+            Assert.Equal(alignments(step1.Item2), control.PG.SelectionAlignment)
+            Assert.Equal({0, 1, 2}.Select(Function(i) i = step1.Item2), buttons.Select(Function(b) b.Checked))
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub SelectingTextShowsItsStyleFontSizeAlignmentAndLanguage()
+        control.PG.Text = "abc def"
+        SelectText(4, 3)
+        Dim family = control.PG.Font.FontFamily
+        control.PG.SelectionFont = New Font(family, 14, FontStyle.Bold Or FontStyle.Underline)
+        control.PG.SelectionAlignment = HorizontalAlignment.Center
+        control.RG.Items.Add(family.Name & " (TrueType)")
+        control.JF.Text = ""
+
+        SelectText(4, 3)
+
+        Assert.Equal({True, False, True}, {control.WJ.Checked, control.QL.Checked, control.FS.Checked})
+        Assert.Equal({False, True, False}, {control.HP.Checked, control.QD.Checked, control.LO.Checked})
+        Assert.Equal(family.Name & " (TrueType)", control.RG.Text)
+        Assert.Equal("14", control.ToolStrip2.Items("CR").Text)
+        Assert.Equal(InputLanguage.CurrentInputLanguage.LayoutName, control.JF.Text)
+
+        SelectText(2, 4)
+        Assert.Equal("", control.RG.Text)
+        Assert.Equal("", control.ToolStrip2.Items("CR").Text)
+    End Sub
+
+    <Fact>
+    Public Sub CutCopyAndPasteGoThroughTheClipboard()
+        control.PG.Text = "hello world"
+        SelectText(0, 6)
+        control.KJ.PerformClick()
+        Assert.Equal("world", control.PG.Text)
+        SelectText(5, 0)
+        control.YG.PerformClick()
+        ' Under Mono a paste of the cut RTF ends in a paragraph break.
+        Assert.Equal("worldhello ", control.PG.Text.TrimEnd(ControlChars.Lf))
+        SelectText(0, 5)
+        control.TQ.PerformClick()
+        Assert.Equal("world", Clipboard.GetText())
+    End Sub
+
+    Private Function TempFile(ByVal name As String, ByVal text As String) As String
+        Dim fileName = Path.Combine(Path.GetTempPath(), "talnora-" & Guid.NewGuid().ToString("N"), name)
+        Directory.CreateDirectory(Path.GetDirectoryName(fileName))
+        If text IsNot Nothing Then File.WriteAllText(fileName, text)
+        Return fileName
+    End Function
+
+    <Fact>
+    Public Sub OpenLoadsTextOrRtfAndListsEachFileOnce()
+        Dim plain = TempFile("notes.txt", "plain words")
+        Dim rich = TempFile("styled.rtf", "{\rtf1\ansi {\b bold} words}")
+
+        Assert.Equal({"Open"}, Drive(Sub() control.PJ.PerformClick(), fileName:=plain))
+        Assert.Equal("plain words", control.PG.Text)
+        Drive(Sub() control.PJ.PerformClick(), fileName:=rich)
+        Assert.Equal("bold words", control.PG.Text)
+        Assert.Equal(FontStyle.Bold, StyleAt(0))
+        Assert.Equal(FontStyle.Regular, StyleAt(6))
+        Drive(Sub() control.PJ.PerformClick(), fileName:=plain)
+
+        Assert.Equal({"--< No Selection >--", "notes", "styled"}, control.HI.Items.Cast(Of String)())
+        Assert.Equal({"--< No Selection >--", plain, rich}, control.FileNameList.Items.Cast(Of String)())
+        Assert.Equal("notes", control.HI.Text)
+    End Sub
+
+    <Fact>
+    Public Sub SaveWritesRtfAndListsTheFile()
+        Dim saved = TempFile("saved.rtf", Nothing)
+        control.PG.Text = "kept words"
+
+        Assert.Equal({"Save As"}, Drive(Sub() control.CJ.PerformClick(), fileName:=saved))
+
+        Assert.StartsWith("{\rtf", File.ReadAllText(saved))
+        Assert.Contains("kept words", File.ReadAllText(saved))
+        Assert.Equal({"--< No Selection >--", "saved"}, control.HI.Items.Cast(Of String)())
+        Assert.Equal(saved, control.FileNameList.Items(1))
+        Assert.Equal(1, control.HI.SelectedIndex)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteRemovesTheChosenFileFromDiskAndListsButNotThePlaceholder()
+        Dim doomed = TempFile("doomed.txt", "gone soon")
+        Drive(Sub() control.PJ.PerformClick(), fileName:=doomed)
+
+        Assert.Equal({"Do you want to delete ""doomed"" from disk ?"}, Drive(Sub() control.HU.PerformClick(), DialogResult.No))
+        Assert.True(File.Exists(doomed))
+        Drive(Sub() control.HU.PerformClick(), DialogResult.Yes)
+        Assert.False(File.Exists(doomed))
+        Assert.Equal({"--< No Selection >--"}, control.HI.Items.Cast(Of String)())
+        Assert.Equal({"--< No Selection >--"}, control.FileNameList.Items.Cast(Of String)())
+
+        control.HI.SelectedIndex = 0
+        Assert.Empty(Drive(Sub() control.HU.PerformClick(), DialogResult.Yes))
+        Assert.Equal(1, control.HI.Items.Count)
+    End Sub
+
+    <Fact>
+    Public Sub SymbolButtonInsertsItsSymbolAtTheCaret()
+        control.PG.Text = "abcd"
+        SelectText(2, 0)
+        control.EG.PerformClick()
+        Assert.True(control.SymbolPanel.Visible)
+
+        control.ToolStripButton2.PerformClick()
+
+        ' Under Mono the hidden RTF prefix stays in TextEditor3 as text, ending in the symbol.
+        Assert.EndsWith(ChrW(&H2300), control.TextEditor3.Text.TrimEnd())
+        Assert.Equal("ab" & control.TextEditor3.Text & "cd", control.PG.Text)
+    End Sub
+End Class
