@@ -19,9 +19,9 @@ Public Class CatiaTests
 
     <Fact>
     Public Sub CreateSendsShapedRightToLeftLinesWithOneFontEntryACharacter()
-        ' Kaf, teh, alef, beh with kasra, a space, a digit run, a lam-alef; then seen and alef.
-        control.PG.Text = "کتابِ 12 لا" & vbLf & "سا"
-        For Each bold In {3, 6}
+        ' Kaf with fatha, teh, alef, beh, a space, a digit run, a lam-alef; then seen and alef.
+        control.PG.Text = "کَتاب 12 لا" & vbLf & "سا"
+        For Each bold In {4, 6}
             SelectText(bold, 1)
             control.WJ.PerformClick()
         Next
@@ -33,12 +33,13 @@ Public Class CatiaTests
         Dim scriptCall = Assert.Single(Catia.SystemService.Calls)
         Assert.Equal(Path.GetDirectoryName(GetType(TALNORA.Application).Assembly.Location), scriptCall(0))
         Dim args = CType(CType(scriptCall(4), Object())(0), Object())
-        ' Lam-alef isolated, space, "12", space, kasra, beh isolated, alef final, teh medial, kaf initial.
-        Assert.Equal("FEFB 0020 0031 0032 0020 0650 0628 FE8E FE98 FB90 000A FE8E FEB3", Codes(CStr(args(0))))
+        ' Lam-alef isolated, space, "12", space, beh isolated, alef final, teh medial, fatha, kaf
+        ' initial: the fatha between kaf and teh does not keep them apart.
+        Assert.Equal("FEFB 0020 0031 0032 0020 0628 FE8E FE98 064E FB90 000A FE8E FEB3", Codes(CStr(args(0))))
         Dim fonts = CType(args(1), Object())
         Assert.Equal(14, fonts.Length)
-        ' Beh (PG 3) is the 7th character sent, and "1" (PG 6) the 3rd.
-        Assert.Equal("0010001000000", String.Concat(fonts.Skip(1).Select(Function(f) CType(f, TALNORA.FontProperty).XC)))
+        ' Beh (PG 4) is the 6th character sent, and "1" (PG 6) the 3rd.
+        Assert.Equal("0010010000000", String.Concat(fonts.Skip(1).Select(Function(f) CType(f, TALNORA.FontProperty).XC)))
         Assert.Equal("Center", args(2))
     End Sub
 
