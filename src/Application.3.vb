@@ -341,7 +341,7 @@ Partial Public Class Application
                 FileNameList.Items.Add(BC)
                 HI.SelectedIndex = HI.Items.Count - 1
             Else
-                HI.SelectedItem = StrKind
+                HI.SelectedIndex = FileNameList.Items.IndexOf(BC)
             End If
         End If
         PG.Select()
@@ -440,7 +440,7 @@ Partial Public Class Application
                         FileNameList.Items.Add(BC)
                         HI.SelectedIndex = HI.Items.Count - 1
                     Else
-                        HI.SelectedItem = StrKind1
+                        HI.SelectedIndex = FileNameList.Items.IndexOf(BC)
                     End If
                 End If
                 PG.Select()

@@ -13,7 +13,7 @@ Partial Public Class Application
         On Error Resume Next
 
         ' Under On Error Resume Next nothing throws. Err is cleared first so the check below
-        ' reflects only the ActiveDocument access, and later calls fail without notice.
+        ' reflects only the ActiveDocument access; a later failure is shown at the end.
         Err.Clear()
         Dim DYDoc As Object = DK.ActiveDocument
 
@@ -448,6 +448,11 @@ Partial Public Class Application
         Dim OK2 As String = LF("tE24MBsd9W7pcQ0mCLRz1A==", "MelveNor")
 
         SS.ExecuteScript(LM, 1, OK1, OK2, CMD)
+        ' Resume Next kept going past any failed step, so Err still holds the failure.
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
 
         MessageBox.Show(LF("utPjnEv8j3NyojZeZ+W2bg==", "MelveNor"), LF("utPjnEv8j3NyojZeZ+W2bg==", "MelveNor"), _
                         MessageBoxButtons.OK, MessageBoxIcon.Information)

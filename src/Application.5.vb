@@ -234,12 +234,19 @@ Partial Public Class Application
                                 Else
                                     C3 = C6 & C3
                                     ReDim Preserve AH(UBound(AH) + 1)
-                                    ' Shifts AH up by one so the space's entry goes in at AH(1),
-                                    ' the front of the run.
-                                    For IX As Integer = UBound(AH) To 1 Step -1
-                                        AH(IX) = AH(IX - 1)
-                                    Next
-                                    AH(1) = KS(TB, RX)
+                                    ' A space with more of the run after it keeps its place, as in
+                                    ' the first pass. A space that ends the run was written before
+                                    ' the run there, so AH is shifted up by one and its entry goes
+                                    ' in at AH(1), the front of the run.
+                                    U3 = JK(Mid(LX, RX + 1).TrimStart(" "c) & vbLf)
+                                    If U3 = "000A" Or XL.Contains(U3) Then
+                                        For IX As Integer = UBound(AH) To 1 Step -1
+                                            AH(IX) = AH(IX - 1)
+                                        Next
+                                        AH(1) = KS(TB, RX)
+                                    Else
+                                        AH(UBound(AH)) = KS(TB, RX)
+                                    End If
                                 End If
                             End If
                         End If

@@ -10,8 +10,8 @@ Partial Public Class Application
     Inherits UserControl
 
     Private Sub NH(sender As Object, e As EventArgs) Handles GJ.Click
-        ' Every runtime error is swallowed from here on. Only the document and sheet lookups test
-        ' Err and stop.
+        ' Every runtime error is swallowed from here on. The document and sheet lookups test Err
+        ' and stop; any other failure is shown in place of the success message.
         On Error Resume Next
         Err.Clear()
         Dim Doc = DK.ActiveDocument
@@ -379,6 +379,11 @@ Partial Public Class Application
         Dim macro_path As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
         Dim macro_name As String = LF("g6yzJ3xagZZrCGXJ3FKfmw==", "MelveNor")
         Runprogram.ExecuteScript(LM, 1, macro_path, macro_name, ValueToPass)
+        ' Resume Next kept going past any failed step, so Err still holds the failure.
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         MessageBox.Show(LF("utPjnEv8j3NyojZeZ+W2bg==", "MelveNor"), LF("utPjnEv8j3NyojZeZ+W2bg==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
         ' These lines release the references to the application objects.
         Doc = Nothing

@@ -202,7 +202,7 @@ Partial Public Class Application
     ''' Auto picks the Unicode entry points on Windows NT-family systems, so String arguments in
     ''' these declarations are marshalled as UTF-16.
     ''' </summary>
-    Private Declare Auto Function SetActiveWindow Lib "user32.dll" (ByVal hwnd As Long) As Long
+    Private Declare Auto Function SetActiveWindow Lib "user32.dll" (ByVal hwnd As IntPtr) As IntPtr
     ''' <summary>
     ''' The result is an IntPtr, so it keeps the full pointer width in both 32-bit and 64-bit
     ''' processes.

@@ -826,9 +826,8 @@ Module Module1
         End Using
     End Function
     Function JW(ByVal FV() As Byte) As Image
-        Using ms As New MemoryStream(FV)
-            Return Image.FromStream(ms)
-        End Using
+        ' The image reads its stream for as long as it lives, so the stream is left open.
+        Return Image.FromStream(New MemoryStream(FV))
     End Function
     ''' <summary>
     ''' The code of the first character of TX as 4 upper-case hex digits, the form the tables hold.

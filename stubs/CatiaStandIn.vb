@@ -99,12 +99,14 @@ End Class
 
 ''' <summary>
 ''' CATIA would run the function of the script in the library; the stand-in keeps each call in Calls
-''' ({libraryPath, libraryType, scriptName, functionName, parameters}) and writes it out.
+''' ({libraryPath, libraryType, scriptName, functionName, parameters}) and writes it out. Like CATIA,
+''' it fails when the library folder does not exist.
 ''' </summary>
 Public Class SystemService
     Public ReadOnly Calls As New List(Of Object())()
 
     Public Sub ExecuteScript(ByVal libraryPath As String, ByVal libraryType As Integer, ByVal scriptName As String, ByVal functionName As String, ByVal parameters As Object())
+        If Not IO.Directory.Exists(libraryPath) Then Throw New COMException("The library " & libraryPath & " cannot be found.")
         Calls.Add(New Object() {libraryPath, libraryType, scriptName, functionName, parameters})
         Console.WriteLine("ExecuteScript: library " & libraryPath & ", script " & scriptName & ", function " & functionName)
         Console.WriteLine("text: " & parameters(0)(0))

@@ -44,12 +44,15 @@ Public Class CatiaTests
     End Sub
 
     <Fact>
-    Public Sub CreateWithoutADrawingShowsTheMessageAndRunsNoScript()
+    Public Sub CreateWithoutADrawingOrScriptLibraryShowsTheFailure()
         control.PG.Text = "ب"
         Catia.OpenDocument = Nothing
         Assert.Equal({"0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8="}, Drive(Sub() control.CG.PerformClick()))
         Catia.OpenDocument = New Document()
         Assert.StartsWith("ksGhmWaPBSWtUV", Assert.Single(Drive(Sub() control.CG.PerformClick())))
+        Catia.OpenDocument = New DrawingDocument()
+        TALNORA.Module1.LM = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Assert.Equal({"The library " & TALNORA.Module1.LM & " cannot be found."}, Drive(Sub() control.CG.PerformClick()))
         Assert.Empty(Catia.SystemService.Calls)
     End Sub
 

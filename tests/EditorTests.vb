@@ -109,6 +109,12 @@ Public Class EditorTests
         Assert.Equal({"--< No Selection >--", "notes", "styled"}, control.HI.Items.Cast(Of String)())
         Assert.Equal({"--< No Selection >--", plain, rich}, control.FileNameList.Items.Cast(Of String)())
         Assert.Equal("notes", control.HI.Text)
+
+        ' A file of the same name in another folder is listed apart and reselected by its path.
+        Dim other = TempFile("notes.txt", "other words")
+        Drive(Sub() control.PJ.PerformClick(), fileName:=other)
+        Drive(Sub() control.PJ.PerformClick(), fileName:=other)
+        Assert.Equal(3, control.HI.SelectedIndex)
     End Sub
 
     <Fact>
@@ -123,6 +129,11 @@ Public Class EditorTests
         Assert.Equal({"--< No Selection >--", "saved"}, control.HI.Items.Cast(Of String)())
         Assert.Equal(saved, control.FileNameList.Items(1))
         Assert.Equal(1, control.HI.SelectedIndex)
+
+        Dim namesake = TempFile("saved.rtf", Nothing)
+        Drive(Sub() control.CJ.PerformClick(), fileName:=namesake)
+        Drive(Sub() control.CJ.PerformClick(), fileName:=namesake)
+        Assert.Equal(2, control.HI.SelectedIndex)
     End Sub
 
     <Fact>

@@ -64,7 +64,9 @@ Public MustInherit Class HostedControl
                     Else
                         seen.Add(dialog.Text)
                         dialog.Controls.OfType(Of ComboBox)().First(Function(box) box.GetType() Is GetType(ComboBox) AndAlso box.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
-                        dialog.Controls.OfType(Of Button)().First(Function(button) button.Text = "Open" OrElse button.Text = "Save").PerformClick()
+                        Dim accept = dialog.Controls.OfType(Of Button)().First(Function(button) button.Text = "Open" OrElse button.Text = "Save")
+                        ' Clicked after this tick, so that a question it asks is answered too.
+                        dialog.BeginInvoke(New Action(AddressOf accept.PerformClick))
                     End If
                 Next
             End Sub
