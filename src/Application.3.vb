@@ -87,12 +87,14 @@ Partial Public Class Application
         NK()
 
         ' The click handlers act on the button's current Checked state. Checked is then reread
-        ' from the resulting font, so the button matches the text.
+        ' from the resulting font, so the button matches the text. A selection of several fonts
+        ' has no SelectionFont, and the button keeps the state the click gave it.
         If e.Control Then
             Select Case e.KeyCode
                 Case Keys.B
                     WJ.PerformClick()
-                    If Not PG.SelectionFont.Bold Then
+                    If PG.SelectionFont Is Nothing Then
+                    ElseIf Not PG.SelectionFont.Bold Then
                         WJ.Checked = False
                     Else
                         WJ.Checked = True
@@ -102,7 +104,8 @@ Partial Public Class Application
                 Case Keys.I
                     QL.PerformClick()
 
-                    If Not PG.SelectionFont.Italic Then
+                    If PG.SelectionFont Is Nothing Then
+                    ElseIf Not PG.SelectionFont.Italic Then
                         QL.Checked = False
                     Else
                         QL.Checked = True
@@ -112,7 +115,8 @@ Partial Public Class Application
                 Case Keys.U
                     FS.PerformClick()
 
-                    If Not PG.SelectionFont.Underline Then
+                    If PG.SelectionFont Is Nothing Then
+                    ElseIf Not PG.SelectionFont.Underline Then
                         FS.Checked = False
                     Else
                         FS.Checked = True
@@ -178,9 +182,9 @@ Partial Public Class Application
             Dim afnt As Font = Nothing
             If QL.Checked Then
                 If PG.SelectionLength <> 0 Then
-                    Dim x As Short = PG.SelectionStart
-                    Dim y As Short = PG.SelectionLength
-                    Dim i As Short
+                    Dim x As Integer = PG.SelectionStart
+                    Dim y As Integer = PG.SelectionLength
+                    Dim i As Integer
                     For i = x To x + y - 1
                         PG.SelectionStart = i
                         PG.SelectionLength = 1
@@ -197,9 +201,9 @@ Partial Public Class Application
                 End If
             Else
                 If PG.SelectionLength <> 0 Then
-                    Dim x As Short = PG.SelectionStart
-                    Dim y As Short = PG.SelectionLength
-                    Dim i As Short
+                    Dim x As Integer = PG.SelectionStart
+                    Dim y As Integer = PG.SelectionLength
+                    Dim i As Integer
                     For i = x To x + y - 1
                         PG.SelectionStart = i
                         PG.SelectionLength = 1
@@ -228,9 +232,9 @@ Partial Public Class Application
             Dim afnt As Font = Nothing
             If WJ.Checked Then
                 If PG.SelectionLength <> 0 Then
-                    Dim x As Short = PG.SelectionStart
-                    Dim y As Short = PG.SelectionLength
-                    Dim i As Short
+                    Dim x As Integer = PG.SelectionStart
+                    Dim y As Integer = PG.SelectionLength
+                    Dim i As Integer
                     For i = x To x + y - 1
                         PG.SelectionStart = i
                         PG.SelectionLength = 1
@@ -245,9 +249,9 @@ Partial Public Class Application
                 End If
             Else
                 If PG.SelectionLength <> 0 Then
-                    Dim x As Short = PG.SelectionStart
-                    Dim y As Short = PG.SelectionLength
-                    Dim i As Short
+                    Dim x As Integer = PG.SelectionStart
+                    Dim y As Integer = PG.SelectionLength
+                    Dim i As Integer
                     For i = x To x + y - 1
                         PG.SelectionStart = i
                         PG.SelectionLength = 1
@@ -276,9 +280,9 @@ Partial Public Class Application
             Dim afnt As Font = Nothing
             If FS.Checked Then
                 If PG.SelectionLength <> 0 Then
-                    Dim x As Short = PG.SelectionStart
-                    Dim y As Short = PG.SelectionLength
-                    Dim i As Short
+                    Dim x As Integer = PG.SelectionStart
+                    Dim y As Integer = PG.SelectionLength
+                    Dim i As Integer
                     For i = x To x + y - 1
                         PG.SelectionStart = i
                         PG.SelectionLength = 1
@@ -293,9 +297,9 @@ Partial Public Class Application
                 End If
             Else
                 If PG.SelectionLength <> 0 Then
-                    Dim x As Short = PG.SelectionStart
-                    Dim y As Short = PG.SelectionLength
-                    Dim i As Short
+                    Dim x As Integer = PG.SelectionStart
+                    Dim y As Integer = PG.SelectionLength
+                    Dim i As Integer
 
                     For i = x To x + y - 1
                         PG.SelectionStart = i
@@ -326,9 +330,9 @@ Partial Public Class Application
     End Sub
 
     ''' <summary>
-    ''' OpenFile leaves BC empty when the dialog is cancelled. HI and FileNameList are parallel
-    ''' lists: the same index holds the display name without extension and the full path. Repeats
-    ''' are detected by full path, so an already listed file is only reselected.
+    ''' OpenFile leaves BC empty when the dialog is cancelled or the file cannot be read. HI and
+    ''' FileNameList are parallel lists: the same index holds the display name without extension and
+    ''' the full path. Repeats are detected by full path, so an already listed file is only reselected.
     ''' </summary>
     Private Sub PJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PJ.Click
         OpenFile()
@@ -370,21 +374,25 @@ Partial Public Class Application
             End If
             eFile = Nothing
         Catch ex As Exception
+            ' A file that cannot be read is not registered, as after a cancelled dialog.
+            BC = ""
+            MsgBox("The file cannot be opened", MsgBoxStyle.Critical, "Open")
         End Try
     End Sub
 
     Private Function OpenFileDialog() As String
-        Dim loadOpen As New System.Windows.Forms.OpenFileDialog()
-        loadOpen.Multiselect = False
-        loadOpen.InitialDirectory = Module1.TC
-        loadOpen.ShowReadOnly = False
-        loadOpen.ReadOnlyChecked = False
-        loadOpen.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
-        If loadOpen.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-            Return loadOpen.FileName
-        Else
-            Return ""
-        End If
+        Using loadOpen As New System.Windows.Forms.OpenFileDialog()
+            loadOpen.Multiselect = False
+            loadOpen.InitialDirectory = Module1.TC
+            loadOpen.ShowReadOnly = False
+            loadOpen.ReadOnlyChecked = False
+            loadOpen.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
+            If loadOpen.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                Return loadOpen.FileName
+            Else
+                Return ""
+            End If
+        End Using
     End Function
 
     Private Sub KJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KJ.Click
@@ -483,10 +491,10 @@ Partial Public Class Application
         ' Any failing step is skipped and the next one still runs.
         On Error Resume Next
 
-        Dim startLoc As Short = PG.SelectionStart
+        Dim startLoc As Integer = PG.SelectionStart
         Dim SlectFont As Font
         Dim SymFont As Font
-        Dim LeF As Short = PG.Text.Length
+        Dim LeF As Integer = PG.Text.Length
         SlectFont = PG.SelectionFont
         SymFont = New Font(LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor"), SlectFont.Size, SlectFont.Style)
 

@@ -13,7 +13,7 @@ Partial Public Class Application
         On Error Resume Next
 
         ' Under On Error Resume Next nothing throws. Err is cleared first so the check below
-        ' reflects only the ActiveDocument access; a later failure is shown at the end.
+        ' reflects only the ActiveDocument access; a later failure skips the script and is shown.
         Err.Clear()
         Dim DYDoc As Object = DK.ActiveDocument
 
@@ -442,6 +442,12 @@ Partial Public Class Application
         Dim CMD(0) As Object
         CMD(0) = RestoreArg
 
+        ' A failed step leaves Err set, and the script is not run on its partial data. This is
+        ' tested before LF, whose own caught failure would clear Err.
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Dim SS As Object = DK.SystemService
 
         Dim OK1 As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")

@@ -11,7 +11,7 @@ Partial Public Class Application
 
     Private Sub NH(sender As Object, e As EventArgs) Handles GJ.Click
         ' Every runtime error is swallowed from here on. The document and sheet lookups test Err
-        ' and stop; any other failure is shown in place of the success message.
+        ' and stop; any other failure skips the script and is shown in place of the success message.
         On Error Resume Next
         Err.Clear()
         Dim Doc = DK.ActiveDocument
@@ -375,6 +375,12 @@ Partial Public Class Application
         ' ExecuteScript receives a single argument holding the array of text, fonts and alignment.
         Dim ValueToPass(0) As Object
         ValueToPass(0) = ValueToPass2
+        ' A failed step leaves Err set, and the script is not run on its partial data. This is
+        ' tested before LF, whose own caught failure would clear Err.
+        If Err.Number <> 0 Then
+            MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            Exit Sub
+        End If
         Dim Runprogram = DK.SystemService
         Dim macro_path As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
         Dim macro_name As String = LF("g6yzJ3xagZZrCGXJ3FKfmw==", "MelveNor")

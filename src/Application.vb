@@ -227,13 +227,13 @@ Partial Public Class Application
     ''' </summary>
     Private Declare Auto Function ShowWindow Lib "user32.dll" (ByVal hwnd As IntPtr, ByVal nCmdShow As Integer) As Boolean
 
-    Private Declare Auto Function SetWindowText Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal lpString As String) As Long
+    Private Declare Auto Function SetWindowText Lib "user32.dll" (ByVal hWnd As IntPtr, ByVal lpString As String) As Integer
 
     ''' <summary>
     ''' GetParent returns zero when the window has no parent.
     ''' </summary>
-    Private Declare Auto Function GetParent Lib "user32.dll" (ByVal hwnd As Integer) As Integer
+    Private Declare Auto Function GetParent Lib "user32.dll" (ByVal hwnd As IntPtr) As IntPtr
 
-    Private Declare Auto Function GetWindowTextLength Lib "user32.dll" Alias "GetWindowTextLengthA" (ByVal hWnd As Long) As Long
+    Private Declare Auto Function GetWindowTextLength Lib "user32.dll" Alias "GetWindowTextLengthA" (ByVal hWnd As IntPtr) As Integer
 
 End Class

@@ -32,6 +32,19 @@ Public Class EditorTests
 
         Assert.Equal({FontStyle.Bold, FontStyle.Regular, FontStyle.Italic Or FontStyle.Underline, FontStyle.Regular, FontStyle.Underline, FontStyle.Underline},
                      Enumerable.Range(0, 6).Select(AddressOf StyleAt).ToArray())
+
+        ' A key on a selection of several fonts, which has no SelectionFont, styles all of it as
+        ' its button now shows.
+        SelectText(0, 6)
+        Press(Keys.Control Or Keys.B)
+        Dim bold = control.WJ.Checked
+        Assert.All(Enumerable.Range(0, 6).Select(AddressOf StyleAt), Sub(style) Assert.Equal(bold, style.HasFlag(FontStyle.Bold)))
+
+        ' A selection past 32767, the end of a Short's range, is styled too.
+        control.PG.Text = New String("a"c, 33000)
+        SelectText(32990, 2)
+        control.QL.PerformClick()
+        Assert.Equal(FontStyle.Italic, StyleAt(32991))
     End Sub
 
     <Fact>
@@ -165,5 +178,13 @@ Public Class EditorTests
         ' Under Mono the hidden RTF prefix stays in TextEditor3 as text, ending in the symbol.
         Assert.EndsWith(ChrW(&H2300), control.TextEditor3.Text.TrimEnd())
         Assert.Equal("ab" & control.TextEditor3.Text & "cd", control.PG.Text)
+
+        ' Past the 16-bit range of a Short, the symbol and caret still land at the caret.
+        control.PG.Text = New String("a"c, 33000)
+        SelectText(32990, 0)
+        control.ToolStripButton2.PerformClick()
+        Assert.Equal(32991, control.PG.SelectionStart)
+        SelectText(32990, 1)
+        Assert.Equal(control.TextEditor3.Font.Name, control.PG.SelectionFont.Name)
     End Sub
 End Class
