@@ -9,7 +9,7 @@ Partial Public Class Application
     ''' Unlike the neighbouring Friend fields, this one is Private, so other code in the assembly
     ''' cannot reach it directly. Widening its access changes what outside code can do with it.
     ''' </summary>
-    Private WithEvents CR As System.Windows.Forms.ToolStripComboBox
+    Private WithEvents FontSizeBox As System.Windows.Forms.ToolStripComboBox
 #End Region
 
 End Class

@@ -7,84 +7,85 @@ Partial Public Class Application
     ''' Exceptions are swallowed so a selection the box cannot report never breaks the caret. The
     ''' alignment buttons are resynced before the font controls.
     ''' </summary>
-    Private Sub PG_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PG.SelectionChanged
+    Private Sub TextEditor_SelectionChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextEditor.SelectionChanged
         Try
-            Select Case PG.SelectionAlignment
+            Select Case TextEditor.SelectionAlignment
                 Case HorizontalAlignment.Left
-                    TE(sender, e)
+                    AlignLeft(sender, e)
                 Case HorizontalAlignment.Right
-                    NI(sender, e)
+                    AlignRight(sender, e)
                 Case HorizontalAlignment.Center
-                    VC(sender, e)
+                    AlignCenter(sender, e)
             End Select
 
             ' SelectionFont is Nothing when the selection spans more than one font, so the name
             ' and size boxes are cleared instead.
-            If Not PG.SelectionFont Is Nothing Then
-                If Not PG.SelectionFont.Bold Then
-                    WJ.Checked = False
+            If Not TextEditor.SelectionFont Is Nothing Then
+                If Not TextEditor.SelectionFont.Bold Then
+                    BoldButton.Checked = False
                 Else
-                    WJ.Checked = True
+                    BoldButton.Checked = True
                 End If
 
-                If Not PG.SelectionFont.Italic Then
-                    QL.Checked = False
+                If Not TextEditor.SelectionFont.Italic Then
+                    ItalicButton.Checked = False
                 Else
-                    QL.Checked = True
+                    ItalicButton.Checked = True
                 End If
 
-                If Not PG.SelectionFont.Underline Then
-                    FS.Checked = False
+                If Not TextEditor.SelectionFont.Underline Then
+                    UnderlineButton.Checked = False
                 Else
-                    FS.Checked = True
+                    UnderlineButton.Checked = True
                 End If
 
                 ' Font list items carry a " (TrueType)" or " (OpenType)" suffix. For example,
                 ' "Arial" is shown as "Arial (TrueType)" when that item exists; otherwise the bare
                 ' name stays as typed text.
-                Dim xFontName As String = PG.SelectionFont.Name
-                If RG.Text = xFontName & " (TrueType)" Or RG.Text = xFontName & " (OpenType)" Then
+                Dim xFontName As String = TextEditor.SelectionFont.Name
+                If FontNameBox.Text = xFontName & " (TrueType)" Or FontNameBox.Text = xFontName & " (OpenType)" Then
                 Else
-                    RG.Text = xFontName
-                    If RG.Items.Contains(xFontName & " (TrueType)") Then
-                        RG.Text = xFontName & " (TrueType)"
-                    ElseIf RG.Items.Contains(xFontName & " (OpenType)") Then
-                        RG.Text = xFontName & " (OpenType)"
+                    FontNameBox.Text = xFontName
+                    If FontNameBox.Items.Contains(xFontName & " (TrueType)") Then
+                        FontNameBox.Text = xFontName & " (TrueType)"
+                    ElseIf FontNameBox.Items.Contains(xFontName & " (OpenType)") Then
+                        FontNameBox.Text = xFontName & " (OpenType)"
                     End If
                 End If
-                If RG.Text = "" Then
-                    If RG.Items.Contains(xFontName & " (TrueType)") Then
-                        RG.Text = xFontName & " (TrueType)"
-                    ElseIf RG.Items.Contains(xFontName & " (OpenType)") Then
-                        RG.Text = xFontName & " (OpenType)"
+                If FontNameBox.Text = "" Then
+                    If FontNameBox.Items.Contains(xFontName & " (TrueType)") Then
+                        FontNameBox.Text = xFontName & " (TrueType)"
+                    ElseIf FontNameBox.Items.Contains(xFontName & " (OpenType)") Then
+                        FontNameBox.Text = xFontName & " (OpenType)"
                     End If
                 End If
 
-                If RG.Items.Contains(xFontName & " (TrueType)") Then
-                    RG.SelectedItem = xFontName & " (TrueType)"
-                ElseIf RG.Items.Contains(xFontName & " (OpenType)") Then
-                    RG.SelectedItem = xFontName & " (OpenType)"
+                If FontNameBox.Items.Contains(xFontName & " (TrueType)") Then
+                    FontNameBox.SelectedItem = xFontName & " (TrueType)"
+                ElseIf FontNameBox.Items.Contains(xFontName & " (OpenType)") Then
+                    FontNameBox.SelectedItem = xFontName & " (OpenType)"
                 End If
 
                 ' Size is written as its text form, so 10.5 appears as "10.5".
-                CR.Text = PG.SelectionFont.Size
+                FontSizeBox.Text = TextEditor.SelectionFont.Size
             Else
-                RG.Text = ""
-                CR.Text = ""
+                FontNameBox.Text = ""
+                FontSizeBox.Text = ""
             End If
 
-            ' NK runs on every selection and key event, after the controls are updated.
-            NK()
+            ' ShowInputLanguage runs on every selection and key event, after the controls are
+            ' updated.
+            ShowInputLanguage()
         Catch ex As Exception
         End Try
     End Sub
 
-    Private Sub PG_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles PG.KeyPress
-        NK()
+    Private Sub TextEditor_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextEditor.KeyPress
+        ShowInputLanguage()
     End Sub
 
-    Private Sub PG_KeyDown_1(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PG.KeyDown
-        NK()
+    Private Sub TextEditor_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextEditor.KeyDown
+        ShowInputLanguage()
 
         ' The click handlers act on the button's current Checked state. Checked is then reread
         ' from the resulting font, so the button matches the text. A selection of several fonts
@@ -92,84 +93,85 @@ Partial Public Class Application
         If e.Control Then
             Select Case e.KeyCode
                 Case Keys.B
-                    WJ.PerformClick()
-                    If PG.SelectionFont Is Nothing Then
-                    ElseIf Not PG.SelectionFont.Bold Then
-                        WJ.Checked = False
+                    BoldButton.PerformClick()
+                    If TextEditor.SelectionFont Is Nothing Then
+                    ElseIf Not TextEditor.SelectionFont.Bold Then
+                        BoldButton.Checked = False
                     Else
-                        WJ.Checked = True
+                        BoldButton.Checked = True
                     End If
                     e.SuppressKeyPress = True
 
                 Case Keys.I
-                    QL.PerformClick()
+                    ItalicButton.PerformClick()
 
-                    If PG.SelectionFont Is Nothing Then
-                    ElseIf Not PG.SelectionFont.Italic Then
-                        QL.Checked = False
+                    If TextEditor.SelectionFont Is Nothing Then
+                    ElseIf Not TextEditor.SelectionFont.Italic Then
+                        ItalicButton.Checked = False
                     Else
-                        QL.Checked = True
+                        ItalicButton.Checked = True
                     End If
                     e.SuppressKeyPress = True
 
                 Case Keys.U
-                    FS.PerformClick()
+                    UnderlineButton.PerformClick()
 
-                    If PG.SelectionFont Is Nothing Then
-                    ElseIf Not PG.SelectionFont.Underline Then
-                        FS.Checked = False
+                    If TextEditor.SelectionFont Is Nothing Then
+                    ElseIf Not TextEditor.SelectionFont.Underline Then
+                        UnderlineButton.Checked = False
                     Else
-                        FS.Checked = True
+                        UnderlineButton.Checked = True
                     End If
                     e.SuppressKeyPress = True
 
                 Case Keys.L
-                    TE(sender, e)
+                    AlignLeft(sender, e)
 
                 Case Keys.E
-                    VC(sender, e)
+                    AlignCenter(sender, e)
 
                 Case Keys.R
-                    NI(sender, e)
+                    AlignRight(sender, e)
 
             End Select
 
         End If
     End Sub
 
-    Private Sub PG_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles PG.KeyUp
-        NK()
+    Private Sub TextEditor_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles TextEditor.KeyUp
+        ShowInputLanguage()
     End Sub
 
     ''' <summary>
     ''' Shows the current keyboard input language in the status label.
     ''' </summary>
-    Private Sub NK()
-        JF.Text = InputLanguage.CurrentInputLanguage.LayoutName
+    Private Sub ShowInputLanguage()
+        LanguageLabel.Text = InputLanguage.CurrentInputLanguage.LayoutName
     End Sub
 
     ''' <summary>
-    ''' TE, NI and VC align the selection left, right and centre, and check only their own button.
+    ''' AlignLeft, AlignRight and AlignCenter align the selection left, right and centre, and check
+    ''' only their own button.
     ''' </summary>
-    Private Sub TE(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HP.Click
-        PG.SelectionAlignment = HorizontalAlignment.Left
-        HP.Checked = True
-        LO.Checked = False
-        QD.Checked = False
+    Private Sub AlignLeft(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlignLeftButton.Click
+        TextEditor.SelectionAlignment = HorizontalAlignment.Left
+        AlignLeftButton.Checked = True
+        AlignRightButton.Checked = False
+        AlignCenterButton.Checked = False
     End Sub
 
-    Private Sub NI(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LO.Click
-        PG.SelectionAlignment = HorizontalAlignment.Right
-        HP.Checked = False
-        LO.Checked = True
-        QD.Checked = False
+    Private Sub AlignRight(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlignRightButton.Click
+        TextEditor.SelectionAlignment = HorizontalAlignment.Right
+        AlignLeftButton.Checked = False
+        AlignRightButton.Checked = True
+        AlignCenterButton.Checked = False
     End Sub
 
-    Private Sub VC(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QD.Click
-        PG.SelectionAlignment = HorizontalAlignment.Center
-        HP.Checked = False
-        LO.Checked = False
-        QD.Checked = True
+    Private Sub AlignCenter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AlignCenterButton.Click
+        TextEditor.SelectionAlignment = HorizontalAlignment.Center
+        AlignLeftButton.Checked = False
+        AlignRightButton.Checked = False
+        AlignCenterButton.Checked = True
     End Sub
 
     ''' <summary>
@@ -177,151 +179,151 @@ Partial Public Class Application
     ''' own so its family and size stay and only the italic bit changes. For example, start 5 and
     ''' length 3 restyles characters 5, 6 and 7, and then the original selection is restored.
     ''' </summary>
-    Private Sub QL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles QL.Click
+    Private Sub ItalicButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItalicButton.Click
         Try
             Dim afnt As Font = Nothing
-            If QL.Checked Then
-                If PG.SelectionLength <> 0 Then
-                    Dim x As Integer = PG.SelectionStart
-                    Dim y As Integer = PG.SelectionLength
+            If ItalicButton.Checked Then
+                If TextEditor.SelectionLength <> 0 Then
+                    Dim x As Integer = TextEditor.SelectionStart
+                    Dim y As Integer = TextEditor.SelectionLength
                     Dim i As Integer
                     For i = x To x + y - 1
-                        PG.SelectionStart = i
-                        PG.SelectionLength = 1
-                        afnt = New Font(PG.SelectionFont, PG.SelectionFont.Style Or FontStyle.Italic)
-                        PG.SelectionFont = afnt
+                        TextEditor.SelectionStart = i
+                        TextEditor.SelectionLength = 1
+                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Italic)
+                        TextEditor.SelectionFont = afnt
                     Next
 
-                    PG.SelectionStart = x
-                    PG.SelectionLength = y
-                    PG.Focus()
+                    TextEditor.SelectionStart = x
+                    TextEditor.SelectionLength = y
+                    TextEditor.Focus()
                 Else
                     ' With no selection, this sets the style for text typed next at the caret.
-                    PG.SelectionFont = New Font(PG.SelectionFont, PG.SelectionFont.Style Or FontStyle.Italic)
+                    TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Italic)
                 End If
             Else
-                If PG.SelectionLength <> 0 Then
-                    Dim x As Integer = PG.SelectionStart
-                    Dim y As Integer = PG.SelectionLength
+                If TextEditor.SelectionLength <> 0 Then
+                    Dim x As Integer = TextEditor.SelectionStart
+                    Dim y As Integer = TextEditor.SelectionLength
                     Dim i As Integer
                     For i = x To x + y - 1
-                        PG.SelectionStart = i
-                        PG.SelectionLength = 1
-                        afnt = New Font(PG.SelectionFont, PG.SelectionFont.Style And Not FontStyle.Italic)
-                        PG.SelectionFont = afnt
+                        TextEditor.SelectionStart = i
+                        TextEditor.SelectionLength = 1
+                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Italic)
+                        TextEditor.SelectionFont = afnt
 
                     Next
-                    PG.SelectionStart = x
-                    PG.SelectionLength = y
-                    PG.Focus()
+                    TextEditor.SelectionStart = x
+                    TextEditor.SelectionLength = y
+                    TextEditor.Focus()
                 Else
-                    PG.SelectionFont = New Font(PG.SelectionFont, PG.SelectionFont.Style And Not FontStyle.Italic)
+                    TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Italic)
                 End If
             End If
-            PG.Focus()
+            TextEditor.Focus()
         Catch ex As Exception
         End Try
 
     End Sub
 
     ''' <summary>
-    ''' Same per-character scheme as QL_Click, for the bold bit.
+    ''' Same per-character scheme as ItalicButton_Click, for the bold bit.
     ''' </summary>
-    Private Sub WJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WJ.Click
+    Private Sub BoldButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoldButton.Click
         Try
             Dim afnt As Font = Nothing
-            If WJ.Checked Then
-                If PG.SelectionLength <> 0 Then
-                    Dim x As Integer = PG.SelectionStart
-                    Dim y As Integer = PG.SelectionLength
+            If BoldButton.Checked Then
+                If TextEditor.SelectionLength <> 0 Then
+                    Dim x As Integer = TextEditor.SelectionStart
+                    Dim y As Integer = TextEditor.SelectionLength
                     Dim i As Integer
                     For i = x To x + y - 1
-                        PG.SelectionStart = i
-                        PG.SelectionLength = 1
-                        afnt = New Font(PG.SelectionFont, PG.SelectionFont.Style Or FontStyle.Bold)
-                        PG.SelectionFont = afnt
+                        TextEditor.SelectionStart = i
+                        TextEditor.SelectionLength = 1
+                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Bold)
+                        TextEditor.SelectionFont = afnt
                     Next
-                    PG.SelectionStart = x
-                    PG.SelectionLength = y
-                    PG.Focus()
+                    TextEditor.SelectionStart = x
+                    TextEditor.SelectionLength = y
+                    TextEditor.Focus()
                 Else
-                    PG.SelectionFont = New Font(PG.SelectionFont, PG.SelectionFont.Style Or FontStyle.Bold)
+                    TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Bold)
                 End If
             Else
-                If PG.SelectionLength <> 0 Then
-                    Dim x As Integer = PG.SelectionStart
-                    Dim y As Integer = PG.SelectionLength
+                If TextEditor.SelectionLength <> 0 Then
+                    Dim x As Integer = TextEditor.SelectionStart
+                    Dim y As Integer = TextEditor.SelectionLength
                     Dim i As Integer
                     For i = x To x + y - 1
-                        PG.SelectionStart = i
-                        PG.SelectionLength = 1
-                        afnt = New Font(PG.SelectionFont, PG.SelectionFont.Style And Not FontStyle.Bold)
-                        PG.SelectionFont = afnt
+                        TextEditor.SelectionStart = i
+                        TextEditor.SelectionLength = 1
+                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Bold)
+                        TextEditor.SelectionFont = afnt
                     Next
 
-                    PG.SelectionStart = x
-                    PG.SelectionLength = y
-                    PG.Focus()
+                    TextEditor.SelectionStart = x
+                    TextEditor.SelectionLength = y
+                    TextEditor.Focus()
                 Else
-                    PG.SelectionFont = New Font(PG.SelectionFont, PG.SelectionFont.Style And Not FontStyle.Bold)
+                    TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Bold)
                 End If
             End If
-            PG.Focus()
+            TextEditor.Focus()
         Catch ex As Exception
         End Try
 
     End Sub
 
     ''' <summary>
-    ''' Same per-character scheme as QL_Click, for the underline bit.
+    ''' Same per-character scheme as ItalicButton_Click, for the underline bit.
     ''' </summary>
-    Private Sub FS_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FS.Click
+    Private Sub UnderlineButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnderlineButton.Click
         Try
             Dim afnt As Font = Nothing
-            If FS.Checked Then
-                If PG.SelectionLength <> 0 Then
-                    Dim x As Integer = PG.SelectionStart
-                    Dim y As Integer = PG.SelectionLength
+            If UnderlineButton.Checked Then
+                If TextEditor.SelectionLength <> 0 Then
+                    Dim x As Integer = TextEditor.SelectionStart
+                    Dim y As Integer = TextEditor.SelectionLength
                     Dim i As Integer
                     For i = x To x + y - 1
-                        PG.SelectionStart = i
-                        PG.SelectionLength = 1
-                        afnt = New Font(PG.SelectionFont, PG.SelectionFont.Style Or FontStyle.Underline)
-                        PG.SelectionFont = afnt
+                        TextEditor.SelectionStart = i
+                        TextEditor.SelectionLength = 1
+                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Underline)
+                        TextEditor.SelectionFont = afnt
                     Next
-                    PG.SelectionStart = x
-                    PG.SelectionLength = y
-                    PG.Focus()
+                    TextEditor.SelectionStart = x
+                    TextEditor.SelectionLength = y
+                    TextEditor.Focus()
                 Else
-                    PG.SelectionFont = New Font(PG.SelectionFont, PG.SelectionFont.Style Or FontStyle.Underline)
+                    TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Underline)
                 End If
             Else
-                If PG.SelectionLength <> 0 Then
-                    Dim x As Integer = PG.SelectionStart
-                    Dim y As Integer = PG.SelectionLength
+                If TextEditor.SelectionLength <> 0 Then
+                    Dim x As Integer = TextEditor.SelectionStart
+                    Dim y As Integer = TextEditor.SelectionLength
                     Dim i As Integer
 
                     For i = x To x + y - 1
-                        PG.SelectionStart = i
-                        PG.SelectionLength = 1
-                        afnt = New Font(PG.SelectionFont, PG.SelectionFont.Style And Not FontStyle.Underline)
-                        PG.SelectionFont = afnt
+                        TextEditor.SelectionStart = i
+                        TextEditor.SelectionLength = 1
+                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Underline)
+                        TextEditor.SelectionFont = afnt
                     Next
-                    PG.SelectionStart = x
-                    PG.SelectionLength = y
-                    PG.Focus()
+                    TextEditor.SelectionStart = x
+                    TextEditor.SelectionLength = y
+                    TextEditor.Focus()
                 Else
-                    PG.SelectionFont = New Font(PG.SelectionFont, PG.SelectionFont.Style And Not FontStyle.Underline)
+                    TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Underline)
 
                 End If
             End If
-            PG.Focus()
+            TextEditor.Focus()
         Catch ex As Exception
         End Try
 
     End Sub
 
-    Private Sub EG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EG.Click
+    Private Sub SymbolsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SymbolsButton.Click
         If SymbolPanel.Visible = False Then
             SymbolPanel.Visible = True
         Else
@@ -330,46 +332,47 @@ Partial Public Class Application
     End Sub
 
     ''' <summary>
-    ''' OpenFile leaves BC empty when the dialog is cancelled or the file cannot be read. HI and
-    ''' FileNameList are parallel lists: the same index holds the display name without extension and
-    ''' the full path. Repeats are detected by full path, so an already listed file is only reselected.
+    ''' OpenFile leaves BC empty when the dialog is cancelled or the file cannot be read.
+    ''' FileTitleBox and FileNameList are parallel lists: the same index holds the display name
+    ''' without extension and the full path. Repeats are detected by full path, so an already listed
+    ''' file is only reselected.
     ''' </summary>
-    Private Sub PJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PJ.Click
+    Private Sub OpenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenButton.Click
         OpenFile()
         If BC Is "" Then
         Else
             Dim StrKind As String = ""
             StrKind = Path.GetFileNameWithoutExtension(BC)
             If Not FileNameList.Items.Contains(BC) Then
-                HI.Items.Add(StrKind)
+                FileTitleBox.Items.Add(StrKind)
                 FileNameList.Items.Add(BC)
-                HI.SelectedIndex = HI.Items.Count - 1
+                FileTitleBox.SelectedIndex = FileTitleBox.Items.Count - 1
             Else
-                HI.SelectedIndex = FileNameList.Items.IndexOf(BC)
+                FileTitleBox.SelectedIndex = FileNameList.Items.IndexOf(BC)
             End If
         End If
-        PG.Select()
+        TextEditor.Select()
         ' Places the caret after the loaded text.
-        PG.SelectionStart = PG.TextLength
+        TextEditor.SelectionStart = TextEditor.TextLength
     End Sub
 
     Private Sub OpenFile()
         Try
 
 
-            Dim eFile As String = OpenFileDialog()
+            Dim eFile As String = ChooseFileToOpen()
             If Not Object.Equals(eFile, "") Then
 
                 Try
                     ' Setting Rtf throws when the file is not valid RTF, so the same bytes are
                     ' then loaded as plain text. Encoding.Default is the system ANSI code page.
-                    PG.Rtf = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
+                    TextEditor.Rtf = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
                 Catch ex As Exception
-                    PG.Text = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
+                    TextEditor.Text = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
                 End Try
                 BC = eFile
             Else
-                ' An empty BC signals a cancelled dialog to PJ_Click.
+                ' An empty BC signals a cancelled dialog to OpenButton_Click.
                 BC = ""
             End If
             eFile = Nothing
@@ -380,7 +383,7 @@ Partial Public Class Application
         End Try
     End Sub
 
-    Private Function OpenFileDialog() As String
+    Private Function ChooseFileToOpen() As String
         Using loadOpen As New System.Windows.Forms.OpenFileDialog()
             loadOpen.Multiselect = False
             loadOpen.InitialDirectory = Module1.TC
@@ -395,16 +398,16 @@ Partial Public Class Application
         End Using
     End Function
 
-    Private Sub KJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles KJ.Click
-        PG.Cut()
+    Private Sub CutButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CutButton.Click
+        TextEditor.Cut()
     End Sub
 
-    Private Sub TQ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TQ.Click
-        PG.Copy()
+    Private Sub CopyButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CopyButton.Click
+        TextEditor.Copy()
     End Sub
 
-    Private Sub YG_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles YG.Click
-        PG.Paste()
+    Private Sub PasteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PasteButton.Click
+        TextEditor.Paste()
     End Sub
 
     ''' <summary>
@@ -412,14 +415,14 @@ Partial Public Class Application
     ''' 1, 20) takes characters 1 to 20. Text of 19 characters or fewer is used whole, and empty
     ''' text gives "Untitled".
     ''' </summary>
-    Private Sub CJ_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CJ.Click
-        Dim LN As Integer = PG.Text.Length
+    Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
+        Dim LN As Integer = TextEditor.Text.Length
         Dim StrKind As String = ""
         If LN > 0 Then
             If LN > 19 Then
-                StrKind = Mid(PG.Text, 1, 20)
+                StrKind = Mid(TextEditor.Text, 1, 20)
             Else
-                StrKind = PG.Text
+                StrKind = TextEditor.Text
             End If
         End If
         If StrKind = "" Then StrKind = "Untitled"
@@ -431,28 +434,28 @@ Partial Public Class Application
             If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
                 ' SaveFile with only a path writes RTF, whatever extension was chosen.
-                PG.SaveFile(SaveFileDialog1.FileName)
+                TextEditor.SaveFile(SaveFileDialog1.FileName)
                 BC = SaveFileDialog1.FileName
 
                 ' Clearing Modified marks the content as matching the file just written.
-                PG.Modified = False
+                TextEditor.Modified = False
 
-                ' Registers the saved file in the same parallel lists as PJ_Click.
+                ' Registers the saved file in the same parallel lists as OpenButton_Click.
                 If BC Is "" Then
                 Else
 
                     Dim StrKind1 As String = ""
                     StrKind1 = Path.GetFileNameWithoutExtension(BC)
                     If Not FileNameList.Items.Contains(BC) Then
-                        HI.Items.Add(StrKind1)
+                        FileTitleBox.Items.Add(StrKind1)
                         FileNameList.Items.Add(BC)
-                        HI.SelectedIndex = HI.Items.Count - 1
+                        FileTitleBox.SelectedIndex = FileTitleBox.Items.Count - 1
                     Else
-                        HI.SelectedIndex = FileNameList.Items.IndexOf(BC)
+                        FileTitleBox.SelectedIndex = FileNameList.Items.IndexOf(BC)
                     End If
                 End If
-                PG.Select()
-                PG.SelectionStart = PG.TextLength
+                TextEditor.Select()
+                TextEditor.SelectionStart = TextEditor.TextLength
             End If
 
         Catch ex As Exception
@@ -460,26 +463,26 @@ Partial Public Class Application
         End Try
     End Sub
 
-    Private Sub HU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles HU.Click
+    Private Sub DeleteButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles DeleteButton.Click
 
         ' This text is the placeholder shown when no file is chosen.
-        If HI.Text = "--< No Selection >--" Then
+        If FileTitleBox.Text = "--< No Selection >--" Then
             Exit Sub
         End If
 
-        If MessageBox.Show("Do you want to delete """ & HI.Text & """ from disk ?", "Delete File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
+        If MessageBox.Show("Do you want to delete """ & FileTitleBox.Text & """ from disk ?", "Delete File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
         Dim deLine As String = ""
-        ' The HI index is used directly in FileNameList, which relies on the two lists staying
-        ' aligned.
-        deLine = FileNameList.Items(HI.SelectedIndex)
+        ' The FileTitleBox index is used directly in FileNameList, which relies on the two lists
+        ' staying aligned.
+        deLine = FileNameList.Items(FileTitleBox.SelectedIndex)
         Try
             ' Both list entries are removed only after the delete succeeds, and at the same index,
             ' which keeps the lists aligned.
             System.IO.File.Delete(deLine)
-            Dim i As Integer = HI.SelectedIndex
-            HI.Items.RemoveAt(i)
+            Dim i As Integer = FileTitleBox.SelectedIndex
+            FileTitleBox.Items.RemoveAt(i)
             FileNameList.Items.RemoveAt(i)
         Catch exo As Exception
             MessageBox.Show(exo.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -491,11 +494,11 @@ Partial Public Class Application
         ' Any failing step is skipped and the next one still runs.
         On Error Resume Next
 
-        Dim startLoc As Integer = PG.SelectionStart
+        Dim startLoc As Integer = TextEditor.SelectionStart
         Dim SlectFont As Font
         Dim SymFont As Font
-        Dim LeF As Integer = PG.Text.Length
-        SlectFont = PG.SelectionFont
+        Dim LeF As Integer = TextEditor.Text.Length
+        SlectFont = TextEditor.SelectionFont
         SymFont = New Font(LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor"), SlectFont.Size, SlectFont.Style)
 
         TextEditor3.Font = SymFont
@@ -505,21 +508,22 @@ Partial Public Class Application
 
         xrtf = LF("o9MiX36PlEOMrp6Ki/bDay+FQC+8Uv4A+jq28DWkWF5f+SgsRL58F45qQ9RJLpIaUXA9DGdfO4XAit/BxKq83C4pcSzKEUb9q9JT/Ire3pDv6N1RjrunqogalKHMlb0d9csWLF9ZIe6PwEptz24Ebg/KdUxiIA/SxygrEeir6Oc=", "MelveNor") & sz & "\u" & TU & "?\par}"
 
-        ' The symbol is built as RTF in TextEditor3, and only its plain Text is copied into PG.
+        ' The symbol is built as RTF in TextEditor3, and only its plain Text is copied into
+        ' TextEditor.
         TextEditor3.Rtf = xrtf
 
-        PG.SelectionFont = SymFont
-        PG.SelectedText = TextEditor3.Text
-        PG.SelectionStart = startLoc
+        TextEditor.SelectionFont = SymFont
+        TextEditor.SelectedText = TextEditor3.Text
+        TextEditor.SelectionStart = startLoc
         ' Reapplies the symbol font to the one inserted character at startLoc.
-        PG.SelectionLength = 1
-        PG.SelectionFont = SymFont
-        PG.SelectionStart = startLoc + 1
-        PG.SelectionLength = 0
+        TextEditor.SelectionLength = 1
+        TextEditor.SelectionFont = SymFont
+        TextEditor.SelectionStart = startLoc + 1
+        TextEditor.SelectionLength = 0
         ' Leaves the caret after the symbol with the previous font, so typing continues in the
         ' font the user had.
-        PG.SelectionFont = SlectFont
-        PG.Focus()
+        TextEditor.SelectionFont = SlectFont
+        TextEditor.Focus()
     End Sub
 
     ' Each symbol button inserts its symbol, a code of the VR table, at the caret.
@@ -608,22 +612,22 @@ Partial Public Class Application
     ''' </summary>
     Public Function DP() As FontProperty
         Dim xProp As New FontProperty
-        If Module1.VR.Contains(JK(PG.SelectedText)) Then
+        If Module1.VR.Contains(JK(TextEditor.SelectedText)) Then
             xProp.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor")
         Else
-            xProp.BM = PG.SelectionFont.Name
+            xProp.BM = TextEditor.SelectionFont.Name
             If xProp.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor") Then
                 xProp.BM = LF("c1vLvFyFPyvJjBZyKKVYBQ==", "MelveNor")
             End If
         End If
         ' CShort rounds half to even, so 10.5 becomes 10 and 11.5 becomes 12.
-        xProp.RF = CShort(PG.SelectionFont.Size)
+        xProp.RF = CShort(TextEditor.SelectionFont.Size)
         xProp.XC = "0"
         xProp.FV = "0"
         xProp.UP = "0"
-        If PG.SelectionFont.Bold Then xProp.XC = "1"
-        If PG.SelectionFont.Italic Then xProp.FV = "1"
-        If PG.SelectionFont.Underline Then xProp.UP = "1"
+        If TextEditor.SelectionFont.Bold Then xProp.XC = "1"
+        If TextEditor.SelectionFont.Italic Then xProp.FV = "1"
+        If TextEditor.SelectionFont.Underline Then xProp.UP = "1"
         Return xProp
     End Function
 

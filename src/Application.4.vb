@@ -5,10 +5,11 @@ Partial Public Class Application
     Inherits UserControl
 
     ''' <summary>
-    ''' Shapes PG's text for right-to-left display, collects one font entry per output character,
-    ''' and passes text, entries and alignment to a script through the CATIA SystemService.
+    ''' Shapes TextEditor's text for right-to-left display, collects one font entry per output
+    ''' character, and passes text, entries and alignment to a script through the CATIA
+    ''' SystemService.
     ''' </summary>
-    Private Sub KB(sender As Object, e As EventArgs) Handles CG.Click
+    Private Sub CreateButton_Click(sender As Object, e As EventArgs) Handles CreateButton.Click
         '========================== خروجی بی آر دی =============================
         On Error Resume Next
 
@@ -52,20 +53,20 @@ Partial Public Class Application
         Dim i As Short
         Dim HC As Short = 0
 
-        Dim asArray() As String = PG.Lines()
+        Dim asArray() As String = TextEditor.Lines()
         For Each n As String In asArray
             DAT = n
 
             LTR = n.Length
 
             ' Walks each line from its last character to its first, so PHRF1 is built in reverse
-            ' logical order. HC is the offset of the line's first character in PG's text.
+            ' logical order. HC is the offset of the line's first character in TextEditor's text.
             For LTR1 As Short = HC + LTR - 1 To HC Step -1
                 ' Each character is selected before DP() is called, so every font entry added to
                 ' FPSFR or FPSFS belongs to the character selected at that moment.
-                PG.SelectionStart = LTR1
-                PG.SelectionLength = 1
-                HRF = PG.SelectedText
+                TextEditor.SelectionStart = LTR1
+                TextEditor.SelectionLength = 1
+                HRF = TextEditor.SelectedText
                 SM = JK(HRF)
 
                 If Not JR.Contains(SM) Then
@@ -433,9 +434,9 @@ Partial Public Class Application
 
         ' SelectionAlignment is read from the selection the loop left behind, which is the last
         ' character it selected.
-        If PG.SelectionAlignment = HorizontalAlignment.Left Then RestoreArg(2) = "Left"
-        If PG.SelectionAlignment = HorizontalAlignment.Center Then RestoreArg(2) = "Center"
-        If PG.SelectionAlignment = HorizontalAlignment.Right Then RestoreArg(2) = "Right"
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Left Then RestoreArg(2) = "Left"
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Center Then RestoreArg(2) = "Center"
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Right Then RestoreArg(2) = "Right"
 
         ' RestoreArg is wrapped in a one-element array so the script gets text, font entries and
         ' alignment as a single argument.

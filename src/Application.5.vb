@@ -2,11 +2,11 @@ Partial Public Class Application
     Inherits System.Windows.Forms.UserControl
 
     ''' <summary>
-    ''' Rebuilds the text of the single selected text object in reading order and shows it in PG
-    ''' with per-character fonts and the paragraph alignment. It makes two passes: the first builds
-    ''' the text and the second builds a matching list of font entries.
+    ''' Rebuilds the text of the single selected text object in reading order and shows it in
+    ''' TextEditor with per-character fonts and the paragraph alignment. It makes two passes: the
+    ''' first builds the text and the second builds a matching list of font entries.
     ''' </summary>
-    Private Sub IO(ByVal sender As Object, ByVal e As EventArgs) Handles PU.Click
+    Private Sub SelectTextButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SelectTextButton.Click
         ' With Resume Next a failing statement is skipped silently, so only the explicit
         ' Err.Number checks stop the method early.
         On Error Resume Next
@@ -194,9 +194,9 @@ Partial Public Class Application
         ' Removes the vbLf added after the last line; an empty text leaves a single vbLf, so the
         ' length is never zero here.
         T9 = Mid(T9, 1, T9.Length - 1)
-        PG.Text = T9
-        ' Second pass: FZ must end up with one entry per character of PG.Text, in the same order,
-        ' because C4(RX) styles character RX - 1.
+        TextEditor.Text = T9
+        ' Second pass: FZ must end up with one entry per character of TextEditor.Text, in the same
+        ' order, because C4(RX) styles character RX - 1.
         LX = TB.Text
         FE = LX.Length
         For RX = 1 To FE
@@ -310,7 +310,7 @@ Partial Public Class Application
                     C4(UBound(C4)) = FZ(IX)
                 Next
                 ReDim FZ(0)
-                ' Leaves an empty slot for the vbLf, so later indices still line up with PG
+                ' Leaves an empty slot for the vbLf, so later indices still line up with TextEditor
                 ' characters.
                 ReDim Preserve C4(UBound(C4) + 1)
             End If
@@ -331,12 +331,12 @@ Partial Public Class Application
             C4(UBound(C4)) = FZ(IX)
         Next
         ' Resets the base font but keeps the current size.
-        PG.Font = New System.Drawing.Font("Microsoft Sans Serif", PG.SelectionFont.Size)
+        TextEditor.Font = New System.Drawing.Font("Microsoft Sans Serif", TextEditor.SelectionFont.Size)
         For RX = 1 To UBound(C4)
-            PG.SelectionStart = RX - 1
-            PG.SelectionLength = 1
+            TextEditor.SelectionStart = RX - 1
+            TextEditor.SelectionLength = 1
             ' The newline's empty slot in C4 is never read.
-            If PG.SelectedText <> vbLf Then
+            If TextEditor.SelectedText <> vbLf Then
 
                 ' Starts as Regular (0); each flag is toggled at most once, so Xor acts as Or.
                 Dim FG As FontStyle = Nothing
@@ -353,23 +353,23 @@ Partial Public Class Application
 
                 Dim RP As System.Drawing.Font
                 RP = New System.Drawing.Font(C4(RX).BM, C4(RX).RF, FG)
-                PG.SelectionFont = RP
+                TextEditor.SelectionFont = RP
             End If
         Next
         Dim GSC As Object
         GSC = TB.GetParameterOnSubString(13, 1, 1)
-        PG.SelectAll()
+        TextEditor.SelectAll()
         ' Only 0, 1 and 2 map to an alignment; any other value leaves the alignment unchanged.
         If GSC = 0 Then
-            PG.SelectionAlignment = HorizontalAlignment.Left
+            TextEditor.SelectionAlignment = HorizontalAlignment.Left
         ElseIf GSC = 1 Then
-            PG.SelectionAlignment = HorizontalAlignment.Center
+            TextEditor.SelectionAlignment = HorizontalAlignment.Center
         ElseIf GSC = 2 Then
-            PG.SelectionAlignment = HorizontalAlignment.Right
+            TextEditor.SelectionAlignment = HorizontalAlignment.Right
         End If
         ' Leaves the caret at the end with nothing selected.
-        PG.SelectionStart = PG.Text.Length
-        PG.SelectionLength = 0
+        TextEditor.SelectionStart = TextEditor.Text.Length
+        TextEditor.SelectionLength = 0
         ' Drops the object references once the work is done.
         WB = Nothing
         WS = Nothing

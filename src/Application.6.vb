@@ -9,7 +9,7 @@ Imports System.Security.Cryptography
 Partial Public Class Application
     Inherits UserControl
 
-    Private Sub NH(sender As Object, e As EventArgs) Handles GJ.Click
+    Private Sub ApplyButton_Click(sender As Object, e As EventArgs) Handles ApplyButton.Click
         ' Every runtime error is swallowed from here on. The document and sheet lookups test Err
         ' and stop; any other failure skips the script and is shown in place of the success message.
         On Error Resume Next
@@ -54,7 +54,7 @@ Partial Public Class Application
         ' Writing holds the line reversed. Characters outside JR are gathered into
         ' CaractereNextIsorlateBeforCar and flushed as one block, so a run such as digits keeps
         ' its original left-to-right order.
-        For Each Selectline0 As String In PG.Lines
+        For Each Selectline0 As String In TextEditor.Lines
             Selectline = Selectline0
             Dim Selectline0Length As Short = Selectline0.Length
             ' n is an index into the whole box text, and Iteration is where this line starts. For
@@ -64,9 +64,9 @@ Partial Public Class Application
                 ' Each character is selected so the font properties stored with it can be read.
                 ' This leaves the box's selection on one character, and the alignment read later
                 ' depends on where that is.
-                PG.SelectionStart = n
-                PG.SelectionLength = 1
-                CaractereString = PG.SelectedText
+                TextEditor.SelectionStart = n
+                TextEditor.SelectionLength = 1
+                CaractereString = TextEditor.SelectedText
                 CaractereOrg = JK(CaractereString)
                 If Not JR.Contains(CaractereOrg) Then
                     If CaractereOrg = "0020" Then
@@ -342,8 +342,8 @@ Partial Public Class Application
                 ReDim FontColOrg(0)
             End If
             Writing = Writing & vbLf
-            ' The +1 steps over the single line feed that separates lines in PG.Text, keeping
-            ' Iteration in step with SelectionStart.
+            ' The +1 steps over the single line feed that separates lines in TextEditor.Text,
+            ' keeping Iteration in step with SelectionStart.
             Iteration = Iteration + Selectline0Length + 1
             ReDim Preserve FontCol(UBound(FontCol) + 1)
             ' The line feed slot takes the font of the character before it. When the line added
@@ -363,13 +363,13 @@ Partial Public Class Application
         ValueToPass2(1) = FontColFinal
         ' Only the alignment at the current selection is read, and the whole text is sent with
         ' that one value.
-        If PG.SelectionAlignment = HorizontalAlignment.Left Then
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Left Then
             ValueToPass2(2) = "Left"
         End If
-        If PG.SelectionAlignment = HorizontalAlignment.Center Then
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Center Then
             ValueToPass2(2) = "Center"
         End If
-        If PG.SelectionAlignment = HorizontalAlignment.Right Then
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Right Then
             ValueToPass2(2) = "Right"
         End If
         ' ExecuteScript receives a single argument holding the array of text, fonts and alignment.

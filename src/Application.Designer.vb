@@ -8,37 +8,37 @@ Partial Class Application
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Application))
         Me.ToolStrip1 = New System.Windows.Forms.ToolStrip
-        Me.PJ = New System.Windows.Forms.ToolStripButton
-        Me.CJ = New System.Windows.Forms.ToolStripButton
-        Me.HU = New System.Windows.Forms.ToolStripButton
+        Me.OpenButton = New System.Windows.Forms.ToolStripButton
+        Me.SaveButton = New System.Windows.Forms.ToolStripButton
+        Me.DeleteButton = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator6 = New System.Windows.Forms.ToolStripSeparator
-        Me.KJ = New System.Windows.Forms.ToolStripButton
-        Me.TQ = New System.Windows.Forms.ToolStripButton
-        Me.YG = New System.Windows.Forms.ToolStripButton
+        Me.CutButton = New System.Windows.Forms.ToolStripButton
+        Me.CopyButton = New System.Windows.Forms.ToolStripButton
+        Me.PasteButton = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator7 = New System.Windows.Forms.ToolStripSeparator
-        Me.WJ = New System.Windows.Forms.ToolStripButton
-        Me.QL = New System.Windows.Forms.ToolStripButton
-        Me.FS = New System.Windows.Forms.ToolStripButton
+        Me.BoldButton = New System.Windows.Forms.ToolStripButton
+        Me.ItalicButton = New System.Windows.Forms.ToolStripButton
+        Me.UnderlineButton = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator1 = New System.Windows.Forms.ToolStripSeparator
-        Me.HP = New System.Windows.Forms.ToolStripButton
-        Me.QD = New System.Windows.Forms.ToolStripButton
-        Me.LO = New System.Windows.Forms.ToolStripButton
+        Me.AlignLeftButton = New System.Windows.Forms.ToolStripButton
+        Me.AlignCenterButton = New System.Windows.Forms.ToolStripButton
+        Me.AlignRightButton = New System.Windows.Forms.ToolStripButton
         Me.ToolStripSeparator4 = New System.Windows.Forms.ToolStripSeparator
-        Me.EG = New System.Windows.Forms.ToolStripDropDownButton
+        Me.SymbolsButton = New System.Windows.Forms.ToolStripDropDownButton
         Me.ToolStripSeparator2 = New System.Windows.Forms.ToolStripSeparator
         Me.TJ = New System.Windows.Forms.ToolStripButton
         Me.ToolStrip2 = New System.Windows.Forms.ToolStrip
         Me.ToolStripLabel1 = New System.Windows.Forms.ToolStripLabel
-        Me.RG = New System.Windows.Forms.ToolStripComboBox
-        Me.CR = New System.Windows.Forms.ToolStripComboBox
-        Me.PG = New System.Windows.Forms.RichTextBox
+        Me.FontNameBox = New System.Windows.Forms.ToolStripComboBox
+        Me.FontSizeBox = New System.Windows.Forms.ToolStripComboBox
+        Me.TextEditor = New System.Windows.Forms.RichTextBox
         Me.StatusStrip1 = New System.Windows.Forms.StatusStrip
-        Me.JF = New System.Windows.Forms.ToolStripStatusLabel
-        Me.CG = New System.Windows.Forms.Button
-        Me.GJ = New System.Windows.Forms.Button
-        Me.PU = New System.Windows.Forms.Button
+        Me.LanguageLabel = New System.Windows.Forms.ToolStripStatusLabel
+        Me.CreateButton = New System.Windows.Forms.Button
+        Me.ApplyButton = New System.Windows.Forms.Button
+        Me.SelectTextButton = New System.Windows.Forms.Button
         Me.Panel1 = New System.Windows.Forms.Panel
-        Me.HI = New System.Windows.Forms.ComboBox
+        Me.FileTitleBox = New System.Windows.Forms.ComboBox
         Me.SymbolPanel = New System.Windows.Forms.Panel
         Me.ToolStrip9 = New System.Windows.Forms.ToolStrip
         Me.ToolStripButton64 = New System.Windows.Forms.ToolStripButton
@@ -137,42 +137,42 @@ Partial Class Application
         '
         Me.ToolStrip1.AutoSize = False
         Me.ToolStrip1.BackColor = System.Drawing.Color.Transparent
-        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.PJ, Me.CJ, Me.HU, Me.ToolStripSeparator6, Me.KJ, Me.TQ, Me.YG, Me.ToolStripSeparator7, Me.WJ, Me.QL, Me.FS, Me.ToolStripSeparator1, Me.HP, Me.QD, Me.LO, Me.ToolStripSeparator4, Me.EG, Me.ToolStripSeparator2, Me.TJ})
+        Me.ToolStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.OpenButton, Me.SaveButton, Me.DeleteButton, Me.ToolStripSeparator6, Me.CutButton, Me.CopyButton, Me.PasteButton, Me.ToolStripSeparator7, Me.BoldButton, Me.ItalicButton, Me.UnderlineButton, Me.ToolStripSeparator1, Me.AlignLeftButton, Me.AlignCenterButton, Me.AlignRightButton, Me.ToolStripSeparator4, Me.SymbolsButton, Me.ToolStripSeparator2, Me.TJ})
         Me.ToolStrip1.Location = New System.Drawing.Point(0, 0)
         Me.ToolStrip1.Name = "ToolStrip1"
         Me.ToolStrip1.Size = New System.Drawing.Size(1, 28)
         Me.ToolStrip1.TabIndex = 20
         Me.ToolStrip1.Text = "ToolStrip1"
         '
-        'PJ
+        'OpenButton
         '
-        Me.PJ.BackColor = System.Drawing.Color.Transparent
-        Me.PJ.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.PJ.Image = CType(resources.GetObject("PJ.Image"), System.Drawing.Image)
-        Me.PJ.ImageTransparentColor = System.Drawing.Color.White
-        Me.PJ.Name = "PJ"
-        Me.PJ.Size = New System.Drawing.Size(23, 20)
-        Me.PJ.Text = "Open"
+        Me.OpenButton.BackColor = System.Drawing.Color.Transparent
+        Me.OpenButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.OpenButton.Image = CType(resources.GetObject("OpenButton.Image"), System.Drawing.Image)
+        Me.OpenButton.ImageTransparentColor = System.Drawing.Color.White
+        Me.OpenButton.Name = "OpenButton"
+        Me.OpenButton.Size = New System.Drawing.Size(23, 20)
+        Me.OpenButton.Text = "Open"
         '
-        'CJ
+        'SaveButton
         '
-        Me.CJ.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.CJ.Image = CType(resources.GetObject("CJ.Image"), System.Drawing.Image)
-        Me.CJ.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.CJ.Name = "CJ"
-        Me.CJ.Size = New System.Drawing.Size(23, 20)
-        Me.CJ.Text = "Save"
-        Me.CJ.ToolTipText = "Save"
+        Me.SaveButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.SaveButton.Image = CType(resources.GetObject("SaveButton.Image"), System.Drawing.Image)
+        Me.SaveButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.SaveButton.Name = "SaveButton"
+        Me.SaveButton.Size = New System.Drawing.Size(23, 20)
+        Me.SaveButton.Text = "Save"
+        Me.SaveButton.ToolTipText = "Save"
         '
-        'HU
+        'DeleteButton
         '
-        Me.HU.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.HU.Image = CType(resources.GetObject("HU.Image"), System.Drawing.Image)
-        Me.HU.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.HU.Name = "HU"
-        Me.HU.Size = New System.Drawing.Size(23, 20)
-        Me.HU.Text = "Delete"
-        Me.HU.ToolTipText = "Delete"
+        Me.DeleteButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.DeleteButton.Image = CType(resources.GetObject("DeleteButton.Image"), System.Drawing.Image)
+        Me.DeleteButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.DeleteButton.Name = "DeleteButton"
+        Me.DeleteButton.Size = New System.Drawing.Size(23, 20)
+        Me.DeleteButton.Text = "Delete"
+        Me.DeleteButton.ToolTipText = "Delete"
         '
         'ToolStripSeparator6
         '
@@ -180,35 +180,35 @@ Partial Class Application
         Me.ToolStripSeparator6.Name = "ToolStripSeparator6"
         Me.ToolStripSeparator6.Size = New System.Drawing.Size(6, 34)
         '
-        'KJ
+        'CutButton
         '
-        Me.KJ.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.KJ.Image = CType(resources.GetObject("KJ.Image"), System.Drawing.Image)
-        Me.KJ.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.KJ.Name = "KJ"
-        Me.KJ.Size = New System.Drawing.Size(23, 20)
-        Me.KJ.Text = "Cut"
-        Me.KJ.ToolTipText = "Cut"
+        Me.CutButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.CutButton.Image = CType(resources.GetObject("CutButton.Image"), System.Drawing.Image)
+        Me.CutButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CutButton.Name = "CutButton"
+        Me.CutButton.Size = New System.Drawing.Size(23, 20)
+        Me.CutButton.Text = "Cut"
+        Me.CutButton.ToolTipText = "Cut"
         '
-        'TQ
+        'CopyButton
         '
-        Me.TQ.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.TQ.Image = CType(resources.GetObject("TQ.Image"), System.Drawing.Image)
-        Me.TQ.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.TQ.Name = "TQ"
-        Me.TQ.Size = New System.Drawing.Size(23, 20)
-        Me.TQ.Text = "ToolStripButton4"
-        Me.TQ.ToolTipText = "Copy"
+        Me.CopyButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.CopyButton.Image = CType(resources.GetObject("CopyButton.Image"), System.Drawing.Image)
+        Me.CopyButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.CopyButton.Name = "CopyButton"
+        Me.CopyButton.Size = New System.Drawing.Size(23, 20)
+        Me.CopyButton.Text = "ToolStripButton4"
+        Me.CopyButton.ToolTipText = "Copy"
         '
-        'YG
+        'PasteButton
         '
-        Me.YG.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.YG.Image = CType(resources.GetObject("YG.Image"), System.Drawing.Image)
-        Me.YG.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.YG.Name = "YG"
-        Me.YG.Size = New System.Drawing.Size(23, 20)
-        Me.YG.Text = "ToolStripButton5"
-        Me.YG.ToolTipText = "Paste"
+        Me.PasteButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.PasteButton.Image = CType(resources.GetObject("PasteButton.Image"), System.Drawing.Image)
+        Me.PasteButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.PasteButton.Name = "PasteButton"
+        Me.PasteButton.Size = New System.Drawing.Size(23, 20)
+        Me.PasteButton.Text = "ToolStripButton5"
+        Me.PasteButton.ToolTipText = "Paste"
         '
         'ToolStripSeparator7
         '
@@ -216,38 +216,38 @@ Partial Class Application
         Me.ToolStripSeparator7.Name = "ToolStripSeparator7"
         Me.ToolStripSeparator7.Size = New System.Drawing.Size(6, 34)
         '
-        'WJ
+        'BoldButton
         '
-        Me.WJ.CheckOnClick = True
-        Me.WJ.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.WJ.Image = CType(resources.GetObject("WJ.Image"), System.Drawing.Image)
-        Me.WJ.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.WJ.Name = "WJ"
-        Me.WJ.Size = New System.Drawing.Size(23, 20)
-        Me.WJ.Text = "ToolStripButton1"
-        Me.WJ.ToolTipText = "Bold"
+        Me.BoldButton.CheckOnClick = True
+        Me.BoldButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.BoldButton.Image = CType(resources.GetObject("BoldButton.Image"), System.Drawing.Image)
+        Me.BoldButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.BoldButton.Name = "BoldButton"
+        Me.BoldButton.Size = New System.Drawing.Size(23, 20)
+        Me.BoldButton.Text = "ToolStripButton1"
+        Me.BoldButton.ToolTipText = "Bold"
         '
-        'QL
+        'ItalicButton
         '
-        Me.QL.CheckOnClick = True
-        Me.QL.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.QL.Image = CType(resources.GetObject("QL.Image"), System.Drawing.Image)
-        Me.QL.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.QL.Name = "QL"
-        Me.QL.Size = New System.Drawing.Size(23, 20)
-        Me.QL.Text = "ToolStripButton2"
-        Me.QL.ToolTipText = "Italic"
+        Me.ItalicButton.CheckOnClick = True
+        Me.ItalicButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.ItalicButton.Image = CType(resources.GetObject("ItalicButton.Image"), System.Drawing.Image)
+        Me.ItalicButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.ItalicButton.Name = "ItalicButton"
+        Me.ItalicButton.Size = New System.Drawing.Size(23, 20)
+        Me.ItalicButton.Text = "ToolStripButton2"
+        Me.ItalicButton.ToolTipText = "Italic"
         '
-        'FS
+        'UnderlineButton
         '
-        Me.FS.CheckOnClick = True
-        Me.FS.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.FS.Image = CType(resources.GetObject("FS.Image"), System.Drawing.Image)
-        Me.FS.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.FS.Name = "FS"
-        Me.FS.Size = New System.Drawing.Size(23, 20)
-        Me.FS.Text = "ToolStripButton3"
-        Me.FS.ToolTipText = "Underline"
+        Me.UnderlineButton.CheckOnClick = True
+        Me.UnderlineButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.UnderlineButton.Image = CType(resources.GetObject("UnderlineButton.Image"), System.Drawing.Image)
+        Me.UnderlineButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.UnderlineButton.Name = "UnderlineButton"
+        Me.UnderlineButton.Size = New System.Drawing.Size(23, 20)
+        Me.UnderlineButton.Text = "ToolStripButton3"
+        Me.UnderlineButton.ToolTipText = "Underline"
         '
         'ToolStripSeparator1
         '
@@ -255,40 +255,40 @@ Partial Class Application
         Me.ToolStripSeparator1.Name = "ToolStripSeparator1"
         Me.ToolStripSeparator1.Size = New System.Drawing.Size(6, 34)
         '
-        'HP
+        'AlignLeftButton
         '
-        Me.HP.CheckOnClick = True
-        Me.HP.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.HP.Image = CType(resources.GetObject("HP.Image"), System.Drawing.Image)
-        Me.HP.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.HP.Name = "HP"
-        Me.HP.Size = New System.Drawing.Size(23, 20)
-        Me.HP.Text = "ToolStripButton4"
-        Me.HP.ToolTipText = "Align Text Left"
+        Me.AlignLeftButton.CheckOnClick = True
+        Me.AlignLeftButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.AlignLeftButton.Image = CType(resources.GetObject("AlignLeftButton.Image"), System.Drawing.Image)
+        Me.AlignLeftButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.AlignLeftButton.Name = "AlignLeftButton"
+        Me.AlignLeftButton.Size = New System.Drawing.Size(23, 20)
+        Me.AlignLeftButton.Text = "ToolStripButton4"
+        Me.AlignLeftButton.ToolTipText = "Align Text Left"
         '
-        'QD
+        'AlignCenterButton
         '
-        Me.QD.CheckOnClick = True
-        Me.QD.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.QD.Image = CType(resources.GetObject("QD.Image"), System.Drawing.Image)
-        Me.QD.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.QD.Name = "QD"
-        Me.QD.Size = New System.Drawing.Size(23, 20)
-        Me.QD.Text = "ToolStripButton5"
-        Me.QD.ToolTipText = "Center"
+        Me.AlignCenterButton.CheckOnClick = True
+        Me.AlignCenterButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.AlignCenterButton.Image = CType(resources.GetObject("AlignCenterButton.Image"), System.Drawing.Image)
+        Me.AlignCenterButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.AlignCenterButton.Name = "AlignCenterButton"
+        Me.AlignCenterButton.Size = New System.Drawing.Size(23, 20)
+        Me.AlignCenterButton.Text = "ToolStripButton5"
+        Me.AlignCenterButton.ToolTipText = "Center"
         '
-        'LO
+        'AlignRightButton
         '
-        Me.LO.Checked = True
-        Me.LO.CheckOnClick = True
-        Me.LO.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.LO.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.LO.Image = CType(resources.GetObject("LO.Image"), System.Drawing.Image)
-        Me.LO.ImageTransparentColor = System.Drawing.Color.Magenta
-        Me.LO.Name = "LO"
-        Me.LO.Size = New System.Drawing.Size(23, 20)
-        Me.LO.Text = "ToolStripButton6"
-        Me.LO.ToolTipText = "Align Text Right"
+        Me.AlignRightButton.Checked = True
+        Me.AlignRightButton.CheckOnClick = True
+        Me.AlignRightButton.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.AlignRightButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.AlignRightButton.Image = CType(resources.GetObject("AlignRightButton.Image"), System.Drawing.Image)
+        Me.AlignRightButton.ImageTransparentColor = System.Drawing.Color.Magenta
+        Me.AlignRightButton.Name = "AlignRightButton"
+        Me.AlignRightButton.Size = New System.Drawing.Size(23, 20)
+        Me.AlignRightButton.Text = "ToolStripButton6"
+        Me.AlignRightButton.ToolTipText = "Align Text Right"
         '
         'ToolStripSeparator4
         '
@@ -296,15 +296,15 @@ Partial Class Application
         Me.ToolStripSeparator4.Name = "ToolStripSeparator4"
         Me.ToolStripSeparator4.Size = New System.Drawing.Size(6, 34)
         '
-        'EG
+        'SymbolsButton
         '
-        Me.EG.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
-        Me.EG.Image = CType(resources.GetObject("EG.Image"), System.Drawing.Image)
-        Me.EG.ImageTransparentColor = System.Drawing.Color.White
-        Me.EG.Name = "EG"
-        Me.EG.Size = New System.Drawing.Size(29, 20)
-        Me.EG.Text = "ToolStripDropDownButton1"
-        Me.EG.ToolTipText = "Symbols"
+        Me.SymbolsButton.DisplayStyle = System.Windows.Forms.ToolStripItemDisplayStyle.Image
+        Me.SymbolsButton.Image = CType(resources.GetObject("SymbolsButton.Image"), System.Drawing.Image)
+        Me.SymbolsButton.ImageTransparentColor = System.Drawing.Color.White
+        Me.SymbolsButton.Name = "SymbolsButton"
+        Me.SymbolsButton.Size = New System.Drawing.Size(29, 20)
+        Me.SymbolsButton.Text = "ToolStripDropDownButton1"
+        Me.SymbolsButton.ToolTipText = "Symbols"
         '
         'ToolStripSeparator2
         '
@@ -325,7 +325,7 @@ Partial Class Application
         '
         Me.ToolStrip2.AutoSize = False
         Me.ToolStrip2.BackColor = System.Drawing.Color.FromArgb(CType(CType(250, Byte), Integer), CType(CType(230, Byte), Integer), CType(CType(193, Byte), Integer))
-        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.RG, Me.CR})
+        Me.ToolStrip2.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripLabel1, Me.FontNameBox, Me.FontSizeBox})
         Me.ToolStrip2.Location = New System.Drawing.Point(0, 28)
         Me.ToolStrip2.Name = "ToolStrip2"
         Me.ToolStrip2.Size = New System.Drawing.Size(1, 28)
@@ -339,51 +339,51 @@ Partial Class Application
         Me.ToolStripLabel1.Size = New System.Drawing.Size(41, 15)
         Me.ToolStripLabel1.Text = "Font : "
         '
-        'RG
+        'FontNameBox
         '
-        Me.RG.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
-        Me.RG.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
-        Me.RG.AutoSize = False
-        Me.RG.DropDownHeight = 300
-        Me.RG.FlatStyle = System.Windows.Forms.FlatStyle.Standard
-        Me.RG.IntegralHeight = False
-        Me.RG.Items.AddRange(New Object() {""})
-        Me.RG.Name = "RG"
-        Me.RG.Size = New System.Drawing.Size(305, 23)
-        Me.RG.Text = "Microsoft Sans Serif"
+        Me.FontNameBox.AutoCompleteMode = System.Windows.Forms.AutoCompleteMode.Suggest
+        Me.FontNameBox.AutoCompleteSource = System.Windows.Forms.AutoCompleteSource.ListItems
+        Me.FontNameBox.AutoSize = False
+        Me.FontNameBox.DropDownHeight = 300
+        Me.FontNameBox.FlatStyle = System.Windows.Forms.FlatStyle.Standard
+        Me.FontNameBox.IntegralHeight = False
+        Me.FontNameBox.Items.AddRange(New Object() {""})
+        Me.FontNameBox.Name = "FontNameBox"
+        Me.FontNameBox.Size = New System.Drawing.Size(305, 23)
+        Me.FontNameBox.Text = "Microsoft Sans Serif"
         '
-        'CR
+        'FontSizeBox
         '
-        Me.CR.AutoSize = False
-        Me.CR.DropDownHeight = 200
-        Me.CR.DropDownWidth = 50
-        Me.CR.FlatStyle = System.Windows.Forms.FlatStyle.System
-        Me.CR.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CR.IntegralHeight = False
-        Me.CR.Items.AddRange(New Object() {"8", "9", "10", "11", "12", "14", "16", "18", "20", "22", "24", "26", "28", "36", "48", "72"})
-        Me.CR.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
-        Me.CR.MaxDropDownItems = 20
-        Me.CR.Name = "CR"
-        Me.CR.Size = New System.Drawing.Size(72, 23)
-        Me.CR.Text = "12"
+        Me.FontSizeBox.AutoSize = False
+        Me.FontSizeBox.DropDownHeight = 200
+        Me.FontSizeBox.DropDownWidth = 50
+        Me.FontSizeBox.FlatStyle = System.Windows.Forms.FlatStyle.System
+        Me.FontSizeBox.Font = New System.Drawing.Font("Segoe UI", 9.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.FontSizeBox.IntegralHeight = False
+        Me.FontSizeBox.Items.AddRange(New Object() {"8", "9", "10", "11", "12", "14", "16", "18", "20", "22", "24", "26", "28", "36", "48", "72"})
+        Me.FontSizeBox.Margin = New System.Windows.Forms.Padding(5, 0, 5, 0)
+        Me.FontSizeBox.MaxDropDownItems = 20
+        Me.FontSizeBox.Name = "FontSizeBox"
+        Me.FontSizeBox.Size = New System.Drawing.Size(72, 23)
+        Me.FontSizeBox.Text = "12"
         '
-        'PG
+        'TextEditor
         '
-        Me.PG.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
-        Me.PG.Location = New System.Drawing.Point(1, 54)
-        Me.PG.Margin = New System.Windows.Forms.Padding(20, 0, 20, 0)
-        Me.PG.Name = "PG"
-        Me.PG.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.PG.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.ForcedBoth
-        Me.PG.ShowSelectionMargin = True
-        Me.PG.Size = New System.Drawing.Size(572, 157)
-        Me.PG.TabIndex = 1
-        Me.PG.Text = ""
+        Me.TextEditor.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(178, Byte))
+        Me.TextEditor.Location = New System.Drawing.Point(1, 54)
+        Me.TextEditor.Margin = New System.Windows.Forms.Padding(20, 0, 20, 0)
+        Me.TextEditor.Name = "TextEditor"
+        Me.TextEditor.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.TextEditor.ScrollBars = System.Windows.Forms.RichTextBoxScrollBars.ForcedBoth
+        Me.TextEditor.ShowSelectionMargin = True
+        Me.TextEditor.Size = New System.Drawing.Size(572, 157)
+        Me.TextEditor.TabIndex = 1
+        Me.TextEditor.Text = ""
         '
         'StatusStrip1
         '
         Me.StatusStrip1.GripMargin = New System.Windows.Forms.Padding(0)
-        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.JF})
+        Me.StatusStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.LanguageLabel})
         Me.StatusStrip1.Location = New System.Drawing.Point(0, -29)
         Me.StatusStrip1.Name = "StatusStrip1"
         Me.StatusStrip1.Size = New System.Drawing.Size(1, 30)
@@ -391,66 +391,66 @@ Partial Class Application
         Me.StatusStrip1.Stretch = False
         Me.StatusStrip1.TabIndex = 3
         '
-        'JF
+        'LanguageLabel
         '
-        Me.JF.AutoSize = False
-        Me.JF.Font = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Bold)
-        Me.JF.Margin = New System.Windows.Forms.Padding(0)
-        Me.JF.Name = "JF"
-        Me.JF.Size = New System.Drawing.Size(628, 30)
-        Me.JF.Text = "Persian"
-        Me.JF.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
+        Me.LanguageLabel.AutoSize = False
+        Me.LanguageLabel.Font = New System.Drawing.Font("Segoe UI", 10.0!, System.Drawing.FontStyle.Bold)
+        Me.LanguageLabel.Margin = New System.Windows.Forms.Padding(0)
+        Me.LanguageLabel.Name = "LanguageLabel"
+        Me.LanguageLabel.Size = New System.Drawing.Size(628, 30)
+        Me.LanguageLabel.Text = "Persian"
+        Me.LanguageLabel.TextAlign = System.Drawing.ContentAlignment.MiddleLeft
         '
-        'CG
+        'CreateButton
         '
-        Me.CG.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
-        Me.CG.Location = New System.Drawing.Point(4, 0)
-        Me.CG.Name = "CG"
-        Me.CG.Size = New System.Drawing.Size(55, 23)
-        Me.CG.TabIndex = 4
-        Me.CG.Text = "Create"
-        Me.CG.UseVisualStyleBackColor = False
+        Me.CreateButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(192, Byte), Integer))
+        Me.CreateButton.Location = New System.Drawing.Point(4, 0)
+        Me.CreateButton.Name = "CreateButton"
+        Me.CreateButton.Size = New System.Drawing.Size(55, 23)
+        Me.CreateButton.TabIndex = 4
+        Me.CreateButton.Text = "Create"
+        Me.CreateButton.UseVisualStyleBackColor = False
         '
-        'GJ
+        'ApplyButton
         '
-        Me.GJ.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.GJ.Location = New System.Drawing.Point(67, 0)
-        Me.GJ.Name = "GJ"
-        Me.GJ.Size = New System.Drawing.Size(57, 23)
-        Me.GJ.TabIndex = 5
-        Me.GJ.Text = "Apply"
-        Me.GJ.UseVisualStyleBackColor = False
+        Me.ApplyButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.ApplyButton.Location = New System.Drawing.Point(67, 0)
+        Me.ApplyButton.Name = "ApplyButton"
+        Me.ApplyButton.Size = New System.Drawing.Size(57, 23)
+        Me.ApplyButton.TabIndex = 5
+        Me.ApplyButton.Text = "Apply"
+        Me.ApplyButton.UseVisualStyleBackColor = False
         '
-        'PU
+        'SelectTextButton
         '
-        Me.PU.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
-        Me.PU.Location = New System.Drawing.Point(132, 0)
-        Me.PU.Name = "PU"
-        Me.PU.Size = New System.Drawing.Size(112, 23)
-        Me.PU.TabIndex = 6
-        Me.PU.Text = "Select Text For Edit"
-        Me.PU.UseVisualStyleBackColor = False
+        Me.SelectTextButton.BackColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.SelectTextButton.Location = New System.Drawing.Point(132, 0)
+        Me.SelectTextButton.Name = "SelectTextButton"
+        Me.SelectTextButton.Size = New System.Drawing.Size(112, 23)
+        Me.SelectTextButton.TabIndex = 6
+        Me.SelectTextButton.Text = "Select Text For Edit"
+        Me.SelectTextButton.UseVisualStyleBackColor = False
         '
         'Panel1
         '
         Me.Panel1.BackColor = System.Drawing.Color.Transparent
-        Me.Panel1.Controls.Add(Me.PU)
-        Me.Panel1.Controls.Add(Me.GJ)
-        Me.Panel1.Controls.Add(Me.CG)
+        Me.Panel1.Controls.Add(Me.SelectTextButton)
+        Me.Panel1.Controls.Add(Me.ApplyButton)
+        Me.Panel1.Controls.Add(Me.CreateButton)
         Me.Panel1.Location = New System.Drawing.Point(329, 211)
         Me.Panel1.Name = "Panel1"
         Me.Panel1.Size = New System.Drawing.Size(260, 23)
         Me.Panel1.TabIndex = 8
         '
-        'HI
+        'FileTitleBox
         '
-        Me.HI.FormattingEnabled = True
-        Me.HI.Items.AddRange(New Object() {"--< No Selection >--"})
-        Me.HI.Location = New System.Drawing.Point(79, 2)
-        Me.HI.Name = "HI"
-        Me.HI.RightToLeft = System.Windows.Forms.RightToLeft.Yes
-        Me.HI.Size = New System.Drawing.Size(150, 21)
-        Me.HI.TabIndex = 0
+        Me.FileTitleBox.FormattingEnabled = True
+        Me.FileTitleBox.Items.AddRange(New Object() {"--< No Selection >--"})
+        Me.FileTitleBox.Location = New System.Drawing.Point(79, 2)
+        Me.FileTitleBox.Name = "FileTitleBox"
+        Me.FileTitleBox.RightToLeft = System.Windows.Forms.RightToLeft.Yes
+        Me.FileTitleBox.Size = New System.Drawing.Size(150, 21)
+        Me.FileTitleBox.TabIndex = 0
         '
         'SymbolPanel
         '
@@ -1250,10 +1250,10 @@ Partial Class Application
         Me.Controls.Add(Me.List1)
         Me.Controls.Add(Me.TextEditor3)
         Me.Controls.Add(Me.FileNameList)
-        Me.Controls.Add(Me.HI)
+        Me.Controls.Add(Me.FileTitleBox)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.StatusStrip1)
-        Me.Controls.Add(Me.PG)
+        Me.Controls.Add(Me.TextEditor)
         Me.Controls.Add(Me.ToolStrip2)
         Me.Controls.Add(Me.ToolStrip1)
         Me.Name = "Application"

@@ -25,7 +25,7 @@ Partial Public Class Application
     ''' </summary>
     Private Sub Application_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         On Error Resume Next
-        HI.SelectedIndex = 0
+        FileTitleBox.SelectedIndex = 0
         LM = My.Application.Info.DirectoryPath
         TC = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
         DK = CreateObject("CATIA.Application")
@@ -56,32 +56,32 @@ Partial Public Class Application
     ''' control to a WithEvents field moves its Handles-clause handlers to that control.
     ''' </summary>
     Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStrip
-    Friend WithEvents WJ As System.Windows.Forms.ToolStripButton
-    Friend WithEvents QL As System.Windows.Forms.ToolStripButton
-    Friend WithEvents FS As System.Windows.Forms.ToolStripButton
-    Friend WithEvents HP As System.Windows.Forms.ToolStripButton
-    Friend WithEvents QD As System.Windows.Forms.ToolStripButton
-    Friend WithEvents LO As System.Windows.Forms.ToolStripButton
-    Friend WithEvents EG As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents BoldButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ItalicButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents UnderlineButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AlignLeftButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AlignCenterButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents AlignRightButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SymbolsButton As System.Windows.Forms.ToolStripDropDownButton
     Friend WithEvents ToolStrip2 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripLabel1 As System.Windows.Forms.ToolStripLabel
-    Friend WithEvents PG As System.Windows.Forms.RichTextBox
+    Friend WithEvents TextEditor As System.Windows.Forms.RichTextBox
     Friend WithEvents StatusStrip1 As System.Windows.Forms.StatusStrip
-    Friend WithEvents CG As System.Windows.Forms.Button
-    Friend WithEvents GJ As System.Windows.Forms.Button
-    Friend WithEvents PU As System.Windows.Forms.Button
+    Friend WithEvents CreateButton As System.Windows.Forms.Button
+    Friend WithEvents ApplyButton As System.Windows.Forms.Button
+    Friend WithEvents SelectTextButton As System.Windows.Forms.Button
     Friend WithEvents Panel1 As System.Windows.Forms.Panel
-    Friend WithEvents JF As System.Windows.Forms.ToolStripStatusLabel
-    Friend WithEvents PJ As System.Windows.Forms.ToolStripButton
-    Friend WithEvents CJ As System.Windows.Forms.ToolStripButton
-    Friend WithEvents KJ As System.Windows.Forms.ToolStripButton
-    Friend WithEvents TQ As System.Windows.Forms.ToolStripButton
-    Friend WithEvents YG As System.Windows.Forms.ToolStripButton
+    Friend WithEvents LanguageLabel As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents OpenButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents SaveButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CutButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents CopyButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PasteButton As System.Windows.Forms.ToolStripButton
     Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
     Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents HU As System.Windows.Forms.ToolStripButton
-    Friend WithEvents HI As System.Windows.Forms.ComboBox
+    Friend WithEvents DeleteButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents FileTitleBox As System.Windows.Forms.ComboBox
     Friend WithEvents SymbolPanel As System.Windows.Forms.Panel
     Friend WithEvents ToolStrip3 As System.Windows.Forms.ToolStrip
     Friend WithEvents ToolStripButton2 As System.Windows.Forms.ToolStripButton
@@ -160,7 +160,7 @@ Partial Public Class Application
     Friend WithEvents FileNameList As System.Windows.Forms.ListBox
     Friend WithEvents TJ As System.Windows.Forms.ToolStripButton
     Friend WithEvents TextEditor3 As System.Windows.Forms.RichTextBox
-    Friend WithEvents RG As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents FontNameBox As System.Windows.Forms.ToolStripComboBox
     Friend WithEvents List1 As System.Windows.Forms.ListBox
     Friend WithEvents A_AboutPanel As System.Windows.Forms.Panel
     Friend WithEvents DG As System.Windows.Forms.Button

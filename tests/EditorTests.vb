@@ -5,30 +5,30 @@ Public Class EditorTests
 
     Private Function StyleAt(ByVal index As Integer) As FontStyle
         SelectText(index, 1)
-        Return control.PG.SelectionFont.Style
+        Return control.TextEditor.SelectionFont.Style
     End Function
 
     <Fact>
     Public Sub BoldItalicUnderlineStyleTheSelectionByButtonAndKey()
-        control.PG.Text = "abcdef"
+        control.TextEditor.Text = "abcdef"
         SelectText(0, 2)
-        control.WJ.PerformClick()
+        control.BoldButton.PerformClick()
         SelectText(2, 2)
-        control.QL.PerformClick()
+        control.ItalicButton.PerformClick()
         SelectText(4, 2)
-        control.FS.PerformClick()
+        control.UnderlineButton.PerformClick()
 
         ' A key acts on one character here: Mono reports no SelectionFont for several characters
         ' restyled one by one, and the key handler reads it.
         SelectText(1, 1)
         Press(Keys.Control Or Keys.B)
-        Assert.False(control.WJ.Checked)
+        Assert.False(control.BoldButton.Checked)
         SelectText(2, 1)
         Press(Keys.Control Or Keys.U)
-        Assert.True(control.FS.Checked)
+        Assert.True(control.UnderlineButton.Checked)
         SelectText(3, 1)
         Press(Keys.Control Or Keys.I)
-        Assert.False(control.QL.Checked)
+        Assert.False(control.ItalicButton.Checked)
 
         Assert.Equal({FontStyle.Bold, FontStyle.Regular, FontStyle.Italic Or FontStyle.Underline, FontStyle.Regular, FontStyle.Underline, FontStyle.Underline},
                      Enumerable.Range(0, 6).Select(AddressOf StyleAt).ToArray())
@@ -37,65 +37,65 @@ Public Class EditorTests
         ' its button now shows.
         SelectText(0, 6)
         Press(Keys.Control Or Keys.B)
-        Dim bold = control.WJ.Checked
+        Dim bold = control.BoldButton.Checked
         Assert.All(Enumerable.Range(0, 6).Select(AddressOf StyleAt), Sub(style) Assert.Equal(bold, style.HasFlag(FontStyle.Bold)))
 
         ' A selection past 32767, the end of a Short's range, is styled too.
-        control.PG.Text = New String("a"c, 33000)
+        control.TextEditor.Text = New String("a"c, 33000)
         SelectText(32990, 2)
-        control.QL.PerformClick()
+        control.ItalicButton.PerformClick()
         Assert.Equal(FontStyle.Italic, StyleAt(32991))
     End Sub
 
     <Fact>
     Public Sub AlignmentButtonsAndKeysAlignAndCheckOnlyTheirOwnButton()
-        control.PG.Text = "abc"
-        control.PG.SelectAll()
-        Dim buttons = {control.HP, control.QD, control.LO}
-        For Each step1 In {(Sub() control.QD.PerformClick(), 1), (Sub() control.HP.PerformClick(), 0), (Sub() control.LO.PerformClick(), 2),
+        control.TextEditor.Text = "abc"
+        control.TextEditor.SelectAll()
+        Dim buttons = {control.AlignLeftButton, control.AlignCenterButton, control.AlignRightButton}
+        For Each step1 In {(Sub() control.AlignCenterButton.PerformClick(), 1), (Sub() control.AlignLeftButton.PerformClick(), 0), (Sub() control.AlignRightButton.PerformClick(), 2),
                            (Sub() Press(Keys.Control Or Keys.E), 1), (Sub() Press(Keys.Control Or Keys.L), 0), (Sub() Press(Keys.Control Or Keys.R), 2)}
             step1.Item1()
             Dim alignments = {HorizontalAlignment.Left, HorizontalAlignment.Center, HorizontalAlignment.Right}
-            Assert.Equal(alignments(step1.Item2), control.PG.SelectionAlignment)
+            Assert.Equal(alignments(step1.Item2), control.TextEditor.SelectionAlignment)
             Assert.Equal({0, 1, 2}.Select(Function(i) i = step1.Item2), buttons.Select(Function(b) b.Checked))
         Next
     End Sub
 
     <Fact>
     Public Sub SelectingTextShowsItsStyleFontSizeAlignmentAndLanguage()
-        control.PG.Text = "abc def"
+        control.TextEditor.Text = "abc def"
         SelectText(4, 3)
-        Dim family = control.PG.Font.FontFamily
-        control.PG.SelectionFont = New Font(family, 14, FontStyle.Bold Or FontStyle.Underline)
-        control.PG.SelectionAlignment = HorizontalAlignment.Center
-        control.RG.Items.Add(family.Name & " (TrueType)")
-        control.JF.Text = ""
+        Dim family = control.TextEditor.Font.FontFamily
+        control.TextEditor.SelectionFont = New Font(family, 14, FontStyle.Bold Or FontStyle.Underline)
+        control.TextEditor.SelectionAlignment = HorizontalAlignment.Center
+        control.FontNameBox.Items.Add(family.Name & " (TrueType)")
+        control.LanguageLabel.Text = ""
 
         SelectText(4, 3)
 
-        Assert.Equal({True, False, True}, {control.WJ.Checked, control.QL.Checked, control.FS.Checked})
-        Assert.Equal({False, True, False}, {control.HP.Checked, control.QD.Checked, control.LO.Checked})
-        Assert.Equal(family.Name & " (TrueType)", control.RG.Text)
-        Assert.Equal("14", control.ToolStrip2.Items("CR").Text)
-        Assert.Equal(InputLanguage.CurrentInputLanguage.LayoutName, control.JF.Text)
+        Assert.Equal({True, False, True}, {control.BoldButton.Checked, control.ItalicButton.Checked, control.UnderlineButton.Checked})
+        Assert.Equal({False, True, False}, {control.AlignLeftButton.Checked, control.AlignCenterButton.Checked, control.AlignRightButton.Checked})
+        Assert.Equal(family.Name & " (TrueType)", control.FontNameBox.Text)
+        Assert.Equal("14", control.ToolStrip2.Items("FontSizeBox").Text)
+        Assert.Equal(InputLanguage.CurrentInputLanguage.LayoutName, control.LanguageLabel.Text)
 
         SelectText(2, 4)
-        Assert.Equal("", control.RG.Text)
-        Assert.Equal("", control.ToolStrip2.Items("CR").Text)
+        Assert.Equal("", control.FontNameBox.Text)
+        Assert.Equal("", control.ToolStrip2.Items("FontSizeBox").Text)
     End Sub
 
     <Fact>
     Public Sub CutCopyAndPasteGoThroughTheClipboard()
-        control.PG.Text = "hello world"
+        control.TextEditor.Text = "hello world"
         SelectText(0, 6)
-        control.KJ.PerformClick()
-        Assert.Equal("world", control.PG.Text)
+        control.CutButton.PerformClick()
+        Assert.Equal("world", control.TextEditor.Text)
         SelectText(5, 0)
-        control.YG.PerformClick()
+        control.PasteButton.PerformClick()
         ' Under Mono a paste of the cut RTF ends in a paragraph break.
-        Assert.Equal("worldhello ", control.PG.Text.TrimEnd(ControlChars.Lf))
+        Assert.Equal("worldhello ", control.TextEditor.Text.TrimEnd(ControlChars.Lf))
         SelectText(0, 5)
-        control.TQ.PerformClick()
+        control.CopyButton.PerformClick()
         Assert.Equal("world", Clipboard.GetText())
     End Sub
 
@@ -111,80 +111,80 @@ Public Class EditorTests
         Dim plain = TempFile("notes.txt", "plain words")
         Dim rich = TempFile("styled.rtf", "{\rtf1\ansi {\b bold} words}")
 
-        Assert.Equal({"Open"}, Drive(Sub() control.PJ.PerformClick(), fileName:=plain))
-        Assert.Equal("plain words", control.PG.Text)
-        Drive(Sub() control.PJ.PerformClick(), fileName:=rich)
-        Assert.Equal("bold words", control.PG.Text)
+        Assert.Equal({"Open"}, Drive(Sub() control.OpenButton.PerformClick(), fileName:=plain))
+        Assert.Equal("plain words", control.TextEditor.Text)
+        Drive(Sub() control.OpenButton.PerformClick(), fileName:=rich)
+        Assert.Equal("bold words", control.TextEditor.Text)
         Assert.Equal(FontStyle.Bold, StyleAt(0))
         Assert.Equal(FontStyle.Regular, StyleAt(6))
-        Drive(Sub() control.PJ.PerformClick(), fileName:=plain)
+        Drive(Sub() control.OpenButton.PerformClick(), fileName:=plain)
 
-        Assert.Equal({"--< No Selection >--", "notes", "styled"}, control.HI.Items.Cast(Of String)())
+        Assert.Equal({"--< No Selection >--", "notes", "styled"}, control.FileTitleBox.Items.Cast(Of String)())
         Assert.Equal({"--< No Selection >--", plain, rich}, control.FileNameList.Items.Cast(Of String)())
-        Assert.Equal("notes", control.HI.Text)
+        Assert.Equal("notes", control.FileTitleBox.Text)
 
         ' A file of the same name in another folder is listed apart and reselected by its path.
         Dim other = TempFile("notes.txt", "other words")
-        Drive(Sub() control.PJ.PerformClick(), fileName:=other)
-        Drive(Sub() control.PJ.PerformClick(), fileName:=other)
-        Assert.Equal(3, control.HI.SelectedIndex)
+        Drive(Sub() control.OpenButton.PerformClick(), fileName:=other)
+        Drive(Sub() control.OpenButton.PerformClick(), fileName:=other)
+        Assert.Equal(3, control.FileTitleBox.SelectedIndex)
     End Sub
 
     <Fact>
     Public Sub SaveWritesRtfAndListsTheFile()
         Dim saved = TempFile("saved.rtf", Nothing)
-        control.PG.Text = "kept words"
+        control.TextEditor.Text = "kept words"
 
-        Assert.Equal({"Save As"}, Drive(Sub() control.CJ.PerformClick(), fileName:=saved))
+        Assert.Equal({"Save As"}, Drive(Sub() control.SaveButton.PerformClick(), fileName:=saved))
 
         Assert.StartsWith("{\rtf", File.ReadAllText(saved))
         Assert.Contains("kept words", File.ReadAllText(saved))
-        Assert.Equal({"--< No Selection >--", "saved"}, control.HI.Items.Cast(Of String)())
+        Assert.Equal({"--< No Selection >--", "saved"}, control.FileTitleBox.Items.Cast(Of String)())
         Assert.Equal(saved, control.FileNameList.Items(1))
-        Assert.Equal(1, control.HI.SelectedIndex)
+        Assert.Equal(1, control.FileTitleBox.SelectedIndex)
 
         Dim namesake = TempFile("saved.rtf", Nothing)
-        Drive(Sub() control.CJ.PerformClick(), fileName:=namesake)
-        Drive(Sub() control.CJ.PerformClick(), fileName:=namesake)
-        Assert.Equal(2, control.HI.SelectedIndex)
+        Drive(Sub() control.SaveButton.PerformClick(), fileName:=namesake)
+        Drive(Sub() control.SaveButton.PerformClick(), fileName:=namesake)
+        Assert.Equal(2, control.FileTitleBox.SelectedIndex)
     End Sub
 
     <Fact>
     Public Sub DeleteRemovesTheChosenFileFromDiskAndListsButNotThePlaceholder()
         Dim doomed = TempFile("doomed.txt", "gone soon")
-        Drive(Sub() control.PJ.PerformClick(), fileName:=doomed)
+        Drive(Sub() control.OpenButton.PerformClick(), fileName:=doomed)
 
-        Assert.Equal({"Do you want to delete ""doomed"" from disk ?"}, Drive(Sub() control.HU.PerformClick(), DialogResult.No))
+        Assert.Equal({"Do you want to delete ""doomed"" from disk ?"}, Drive(Sub() control.DeleteButton.PerformClick(), DialogResult.No))
         Assert.True(File.Exists(doomed))
-        Drive(Sub() control.HU.PerformClick(), DialogResult.Yes)
+        Drive(Sub() control.DeleteButton.PerformClick(), DialogResult.Yes)
         Assert.False(File.Exists(doomed))
-        Assert.Equal({"--< No Selection >--"}, control.HI.Items.Cast(Of String)())
+        Assert.Equal({"--< No Selection >--"}, control.FileTitleBox.Items.Cast(Of String)())
         Assert.Equal({"--< No Selection >--"}, control.FileNameList.Items.Cast(Of String)())
 
-        control.HI.SelectedIndex = 0
-        Assert.Empty(Drive(Sub() control.HU.PerformClick(), DialogResult.Yes))
-        Assert.Equal(1, control.HI.Items.Count)
+        control.FileTitleBox.SelectedIndex = 0
+        Assert.Empty(Drive(Sub() control.DeleteButton.PerformClick(), DialogResult.Yes))
+        Assert.Equal(1, control.FileTitleBox.Items.Count)
     End Sub
 
     <Fact>
     Public Sub SymbolButtonInsertsItsSymbolAtTheCaret()
-        control.PG.Text = "abcd"
+        control.TextEditor.Text = "abcd"
         SelectText(2, 0)
-        control.EG.PerformClick()
+        control.SymbolsButton.PerformClick()
         Assert.True(control.SymbolPanel.Visible)
 
         control.ToolStripButton2.PerformClick()
 
         ' Under Mono the hidden RTF prefix stays in TextEditor3 as text, ending in the symbol.
         Assert.EndsWith(ChrW(&H2300), control.TextEditor3.Text.TrimEnd())
-        Assert.Equal("ab" & control.TextEditor3.Text & "cd", control.PG.Text)
+        Assert.Equal("ab" & control.TextEditor3.Text & "cd", control.TextEditor.Text)
 
         ' Past the 16-bit range of a Short, the symbol and caret still land at the caret.
-        control.PG.Text = New String("a"c, 33000)
+        control.TextEditor.Text = New String("a"c, 33000)
         SelectText(32990, 0)
         control.ToolStripButton2.PerformClick()
-        Assert.Equal(32991, control.PG.SelectionStart)
+        Assert.Equal(32991, control.TextEditor.SelectionStart)
         SelectText(32990, 1)
-        Assert.Equal(control.TextEditor3.Font.Name, control.PG.SelectionFont.Name)
+        Assert.Equal(control.TextEditor3.Font.Name, control.TextEditor.SelectionFont.Name)
     End Sub
 End Class

@@ -28,20 +28,20 @@ Public MustInherit Class HostedControl
     End Property
 
     Private Sub Raise(ByVal onEvent As String, ByVal e As EventArgs)
-        GetType(RichTextBox).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control.PG, {e})
+        GetType(RichTextBox).GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control.TextEditor, {e})
     End Sub
 
-    ''' <summary>Presses a key in PG, as the keyboard hands it to PG's KeyDown.</summary>
+    ''' <summary>Presses a key in TextEditor, as the keyboard hands it to its KeyDown.</summary>
     Protected Sub Press(ByVal keyData As Keys)
         Raise("OnKeyDown", New KeyEventArgs(keyData))
     End Sub
 
     ''' <summary>
-    ''' Selects in PG as a user does. Mono raises SelectionChanged when the start moves, before the
-    ''' length is set, so it is raised once more for the whole selection.
+    ''' Selects in TextEditor as a user does. Mono raises SelectionChanged when the start moves,
+    ''' before the length is set, so it is raised once more for the whole selection.
     ''' </summary>
     Protected Sub SelectText(ByVal start As Integer, ByVal length As Integer)
-        control.PG.Select(start, length)
+        control.TextEditor.Select(start, length)
         Raise("OnSelectionChanged", EventArgs.Empty)
     End Sub
 
