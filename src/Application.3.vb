@@ -332,23 +332,23 @@ Partial Public Class Application
     End Sub
 
     ''' <summary>
-    ''' OpenFile leaves BC empty when the dialog is cancelled or the file cannot be read.
+    ''' OpenFile leaves CurrentFile empty when the dialog is cancelled or the file cannot be read.
     ''' FileTitleBox and FileNameList are parallel lists: the same index holds the display name
     ''' without extension and the full path. Repeats are detected by full path, so an already listed
     ''' file is only reselected.
     ''' </summary>
     Private Sub OpenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenButton.Click
         OpenFile()
-        If BC Is "" Then
+        If CurrentFile Is "" Then
         Else
             Dim StrKind As String = ""
-            StrKind = Path.GetFileNameWithoutExtension(BC)
-            If Not FileNameList.Items.Contains(BC) Then
+            StrKind = Path.GetFileNameWithoutExtension(CurrentFile)
+            If Not FileNameList.Items.Contains(CurrentFile) Then
                 FileTitleBox.Items.Add(StrKind)
-                FileNameList.Items.Add(BC)
+                FileNameList.Items.Add(CurrentFile)
                 FileTitleBox.SelectedIndex = FileTitleBox.Items.Count - 1
             Else
-                FileTitleBox.SelectedIndex = FileNameList.Items.IndexOf(BC)
+                FileTitleBox.SelectedIndex = FileNameList.Items.IndexOf(CurrentFile)
             End If
         End If
         TextEditor.Select()
@@ -370,15 +370,15 @@ Partial Public Class Application
                 Catch ex As Exception
                     TextEditor.Text = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
                 End Try
-                BC = eFile
+                CurrentFile = eFile
             Else
-                ' An empty BC signals a cancelled dialog to OpenButton_Click.
-                BC = ""
+                ' An empty CurrentFile signals a cancelled dialog to OpenButton_Click.
+                CurrentFile = ""
             End If
             eFile = Nothing
         Catch ex As Exception
             ' A file that cannot be read is not registered, as after a cancelled dialog.
-            BC = ""
+            CurrentFile = ""
             MsgBox("The file cannot be opened", MsgBoxStyle.Critical, "Open")
         End Try
     End Sub
@@ -386,7 +386,7 @@ Partial Public Class Application
     Private Function ChooseFileToOpen() As String
         Using loadOpen As New System.Windows.Forms.OpenFileDialog()
             loadOpen.Multiselect = False
-            loadOpen.InitialDirectory = Module1.TC
+            loadOpen.InitialDirectory = Module1.DocumentsFolder
             loadOpen.ShowReadOnly = False
             loadOpen.ReadOnlyChecked = False
             loadOpen.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
@@ -429,29 +429,29 @@ Partial Public Class Application
 
         SaveFileDialog1.FileName = StrKind
         SaveFileDialog1.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
-        SaveFileDialog1.InitialDirectory = Module1.TC
+        SaveFileDialog1.InitialDirectory = Module1.DocumentsFolder
         Try
             If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
 
                 ' SaveFile with only a path writes RTF, whatever extension was chosen.
                 TextEditor.SaveFile(SaveFileDialog1.FileName)
-                BC = SaveFileDialog1.FileName
+                CurrentFile = SaveFileDialog1.FileName
 
                 ' Clearing Modified marks the content as matching the file just written.
                 TextEditor.Modified = False
 
                 ' Registers the saved file in the same parallel lists as OpenButton_Click.
-                If BC Is "" Then
+                If CurrentFile Is "" Then
                 Else
 
                     Dim StrKind1 As String = ""
-                    StrKind1 = Path.GetFileNameWithoutExtension(BC)
-                    If Not FileNameList.Items.Contains(BC) Then
+                    StrKind1 = Path.GetFileNameWithoutExtension(CurrentFile)
+                    If Not FileNameList.Items.Contains(CurrentFile) Then
                         FileTitleBox.Items.Add(StrKind1)
-                        FileNameList.Items.Add(BC)
+                        FileNameList.Items.Add(CurrentFile)
                         FileTitleBox.SelectedIndex = FileTitleBox.Items.Count - 1
                     Else
-                        FileTitleBox.SelectedIndex = FileNameList.Items.IndexOf(BC)
+                        FileTitleBox.SelectedIndex = FileNameList.Items.IndexOf(CurrentFile)
                     End If
                 End If
                 TextEditor.Select()
@@ -526,7 +526,7 @@ Partial Public Class Application
         TextEditor.Focus()
     End Sub
 
-    ' Each symbol button inserts its symbol, a code of the VR table, at the caret.
+    ' Each symbol button inserts its symbol, a code of the SymbolCodes table, at the caret.
     Private Sub ToolStripButton2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton2.Click
         InsertSymbolText(CStr(&H2300))
     End Sub
@@ -612,7 +612,7 @@ Partial Public Class Application
     ''' </summary>
     Public Function DP() As FontProperty
         Dim xProp As New FontProperty
-        If Module1.VR.Contains(JK(TextEditor.SelectedText)) Then
+        If Module1.SymbolCodes.Contains(CodeOf(TextEditor.SelectedText)) Then
             xProp.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor")
         Else
             xProp.BM = TextEditor.SelectionFont.Name
@@ -637,7 +637,7 @@ Partial Public Class Application
     ''' </summary>
     Public Function KS(ByVal TXT As Object, ByVal i As Object) As FontProperty
         Dim xProp As New FontProperty
-        xProp.BM = QN(TXT.GetFontName(i, 1))
+        xProp.BM = FamilyName(TXT.GetFontName(i, 1))
         ' The reported size is multiplied by 4. For example, 2.5 gives 10.
         xProp.RF = TXT.GetFontSize(i, 1) * 4
         xProp.XC = "0"

@@ -16,7 +16,7 @@ Partial Public Class Application
         ' Under On Error Resume Next nothing throws. Err is cleared first so the check below
         ' reflects only the ActiveDocument access; a later failure skips the script and is shown.
         Err.Clear()
-        Dim DYDoc As Object = DK.ActiveDocument
+        Dim DYDoc As Object = Catia.ActiveDocument
 
         If Err.Number <> 0 Then
             MessageBox.Show(LF("0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
@@ -67,9 +67,9 @@ Partial Public Class Application
                 TextEditor.SelectionStart = LTR1
                 TextEditor.SelectionLength = 1
                 HRF = TextEditor.SelectedText
-                SM = JK(HRF)
+                SM = CodeOf(HRF)
 
-                If Not JR.Contains(SM) Then
+                If Not LetterCodes.Contains(SM) Then
 
                     If SM = "0020" Then
 
@@ -85,11 +85,11 @@ Partial Public Class Application
                             ' line.
                             If LTR1 > HC Then
                                 BIS = Mid(n, LTR1 - HC, 1)
-                                UnShaped = JK(BIS)
+                                UnShaped = CodeOf(BIS)
 
                                 ' A space next to a joining letter ends the buffered run. A space
                                 ' inside a run stays with it.
-                                If JR.Contains(UnShaped) = True Then
+                                If LetterCodes.Contains(UnShaped) = True Then
                                     ' bis hroof düroost gharar nadarand aser bein eeno bez ba fasele bashand bayad be ham nadanand
 
                                     PHRF1 = PHRF1 & U1Store & HRF
@@ -106,10 +106,10 @@ Partial Public Class Application
                                     ReDim Preserve FPSFR(UBound(FPSFR) + 1)
                                     FPSFR(UBound(FPSFR)) = DP()
                                 Else
-                                    ' Runs of characters outside JR are buffered by prepending,
-                                    ' which keeps them in logical left-to-right order inside the
-                                    ' reversed output. Scanning "12" backwards gives "2", then
-                                    ' "12".
+                                    ' Runs of characters outside LetterCodes are buffered by
+                                    ' prepending, which keeps them in logical left-to-right order
+                                    ' inside the reversed output. Scanning "12" backwards gives "2",
+                                    ' then "12".
                                     U1Store = HRF & U1Store
 
                                     ReDim Preserve FPSFS(UBound(FPSFS) + 1)
@@ -133,29 +133,30 @@ Partial Public Class Application
 
                 Else
 
-                    If Not OT.Contains(SM) Then
-                        ' With NW = 0 only U1 (no joining previous) or U2 (joining previous) is
-                        ' used. With NW = 1, PER and NXT pick U1 (neither), U2 (previous only), U3
-                        ' (next only) or U4 (both). UW is read at SM's index in JR, so both tables
-                        ' must keep the same order.
+                    If Not FixedFormCodes.Contains(SM) Then
+                        ' With DualJoining = 0 only Isolated (no joining previous) or Final (joining
+                        ' previous) is used. With DualJoining = 1, PER and NXT pick Isolated
+                        ' (neither), Final (previous only), Initial (next only) or Medial (both).
+                        ' LetterForms is read at SM's index in LetterCodes, so both tables must keep
+                        ' the same order.
                         Select Case LTR1
                             Case HC
                                 ' A one-character line matches this first Case and keeps its
                                 ' unshaped character.
                                 If LTR > 1 Then
                                     PER = 0
-                                    NXT = JT(DAT, LTR1 - HC + 1, "Next")
+                                    NXT = JoinsNeighbour(DAT, LTR1 - HC + 1, "Next")
 
                                     ' Conditions for code to check is it Zi or Yku.
-                                    GHRF = UW(Array.IndexOf(JR, SM)).NW
+                                    GHRF = LetterForms(Array.IndexOf(LetterCodes, SM)).DualJoining
                                     '=============================================
-                                    If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                    If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
 
                                     If GHRF = 1 Then
                                         If NXT = 1 Then
-                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U3)
+                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Initial)
                                         Else
-                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
                                         End If
                                     End If
                                 End If
@@ -163,59 +164,59 @@ Partial Public Class Application
                             ' The last character has no next neighbour, so NXT is forced to 0.
                             Case HC + LTR - 1
                                 If LTR > 1 Then
-                                    PER = JT(DAT, LTR1 - HC + 1, "Perv")
+                                    PER = JoinsNeighbour(DAT, LTR1 - HC + 1, "Perv")
                                     NXT = 0
-                                    GHRF = UW(Array.IndexOf(JR, SM)).NW
+                                    GHRF = LetterForms(Array.IndexOf(LetterCodes, SM)).DualJoining
 
                                     If PER = 0 Then
-                                        If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                        If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
 
                                         If GHRF = 1 Then
                                             If NXT = 1 Then
-                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U3)
+                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Initial)
                                             Else
-                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
                                             End If
                                         End If
                                     End If
 
                                     If PER = 1 Then
-                                        If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                        If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
                                         If GHRF = 1 Then
                                             If NXT = 1 Then
-                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U4)
+                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Medial)
                                             Else
-                                                HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
                                             End If
                                         End If
                                     End If
                                 End If
 
                             Case Else
-                                PER = JT(DAT, LTR1 - HC + 1, "Perv")
-                                NXT = JT(DAT, LTR1 - HC + 1, "Next")
+                                PER = JoinsNeighbour(DAT, LTR1 - HC + 1, "Perv")
+                                NXT = JoinsNeighbour(DAT, LTR1 - HC + 1, "Next")
                                 ' Conditions for code to check is it Zi or Yku.
-                                GHRF = UW(Array.IndexOf(JR, SM)).NW
+                                GHRF = LetterForms(Array.IndexOf(LetterCodes, SM)).DualJoining
                                 If PER = 0 Then
-                                    If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                    If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
 
                                     If GHRF = 1 Then
                                         If NXT = 1 Then
-                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U3)
+                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Initial)
                                         Else
-                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U1)
+                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
                                         End If
                                     End If
                                 End If
 
                                 If PER = 1 Then
-                                    If GHRF = 0 Then HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                    If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
 
                                     If GHRF = 1 Then
                                         If NXT = 1 Then
-                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U4)
+                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Medial)
                                         Else
-                                            HRF = MU(UW(Array.IndexOf(JR, SM)).U2)
+                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
                                         End If
                                     End If
                                 End If
@@ -230,7 +231,7 @@ Partial Public Class Application
                             If LTR1 > HC Then
 
                                 BIS = Mid(n, LTR1 - HC, 1)
-                                UnShaped = JK(BIS)
+                                UnShaped = CodeOf(BIS)
 
                                 ' A mark directly after shadda (0651) becomes one combined glyph.
                                 ' LTR1 is lowered so the next step skips the shadda already used.
@@ -238,41 +239,41 @@ Partial Public Class Application
 
                                     Select Case SM
                                         Case "064B" 'فتحتین
-                                            HRF = MU("E818")
+                                            HRF = CharOf("E818")
                                             LTR1 = LTR1 - 1
                                         Case "064C" 'ضمتین
-                                            HRF = MU("FC5E")
+                                            HRF = CharOf("FC5E")
                                             LTR1 = LTR1 - 1
                                         Case "064D" 'کسرتین
-                                            HRF = MU("FC5F")
+                                            HRF = CharOf("FC5F")
                                             LTR1 = LTR1 - 1
                                         Case "064E" 'فتحه
-                                            HRF = MU("FC60")
+                                            HRF = CharOf("FC60")
                                             LTR1 = LTR1 - 1
                                         Case "064F" 'ضمه
-                                            HRF = MU("FC61")
+                                            HRF = CharOf("FC61")
                                             LTR1 = LTR1 - 1
                                         Case "0650" 'کسره
-                                            HRF = MU("FC62")
+                                            HRF = CharOf("FC62")
                                             LTR1 = LTR1 - 1
 
                                         Case "E823" 'فتحتین بلند
-                                            HRF = MU("E82A")
+                                            HRF = CharOf("E82A")
                                             LTR1 = LTR1 - 1
                                         Case "E824" 'ضمتین بلند 
-                                            HRF = MU("E82B")
+                                            HRF = CharOf("E82B")
                                             LTR1 = LTR1 - 1
                                         Case "E827" 'کسرتین بلند 
-                                            HRF = MU("E82D")
+                                            HRF = CharOf("E82D")
                                             LTR1 = LTR1 - 1
                                         Case "E820" 'فتحه بلند
-                                            HRF = MU("E828")
+                                            HRF = CharOf("E828")
                                             LTR1 = LTR1 - 1
                                         Case "E821" 'ضمه بلند
-                                            HRF = MU("E829")
+                                            HRF = CharOf("E829")
                                             LTR1 = LTR1 - 1
                                         Case "E826" 'کسره بلند
-                                            HRF = MU("E82C")
+                                            HRF = CharOf("E82C")
                                             LTR1 = LTR1 - 1
                                     End Select
 
@@ -283,45 +284,45 @@ Partial Public Class Application
                     End If
 
                     'Lam Aleft Checker
-                    SM = JK(HRF)
+                    SM = CodeOf(HRF)
 
-                    ' Lam followed by one of these alef final forms becomes a single lam-alef
-                    ' glyph. JT at the lam's position picks the isolated or final ligature, and
+                    ' Lam followed by one of these alef final forms becomes a single lam-alef glyph.
+                    ' JoinsNeighbour at the lam's position picks the isolated or final ligature, and
                     ' LTR1 is lowered to skip the lam.
                     If SM = "FE82" Or SM = "FE84" Or SM = "FE88" Or SM = "FE8E" Then
                         If LTR1 > HC Then
 
                             BIS = Mid(n, LTR1 - HC, 1)
-                            UnShaped = JK(BIS)
+                            UnShaped = CodeOf(BIS)
 
                             If UnShaped = "0644" Or UnShaped = "FEDD" Then
                                 Select Case SM
                                     Case "FE82"
-                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = MU("FEF5")
+                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = CharOf("FEF5")
                                         Else
-                                            HRF = MU("FEF6")
+                                            HRF = CharOf("FEF6")
                                         End If
                                         LTR1 = LTR1 - 1
                                     Case "FE84"
-                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = MU("FEF7")
+                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = CharOf("FEF7")
                                         Else
-                                            HRF = MU("FEF8")
+                                            HRF = CharOf("FEF8")
                                         End If
                                         LTR1 = LTR1 - 1
                                     Case "FE88"
-                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = MU("FEF9")
+                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = CharOf("FEF9")
                                         Else
-                                            HRF = MU("FEFA")
+                                            HRF = CharOf("FEFA")
                                         End If
                                         LTR1 = LTR1 - 1
                                     Case "FE8E"
-                                        If JT(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = MU("FEFB")
+                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
+                                            HRF = CharOf("FEFB")
                                         Else
-                                            HRF = MU("FEFC")
+                                            HRF = CharOf("FEFC")
                                         End If
                                         LTR1 = LTR1 - 1
 
@@ -331,7 +332,7 @@ Partial Public Class Application
                         End If
                     End If
 
-                    SM = JK(HRF)
+                    SM = CodeOf(HRF)
                     ' Final heh after two lams becomes FDF2 only when the farther lam has no
                     ' joining predecessor. LTR1 drops by 2 to skip both lams, and the LTR1 - 1 >
                     ' HC test keeps the second lookback inside the line.
@@ -339,16 +340,16 @@ Partial Public Class Application
                         If LTR1 > HC Then
 
                             BIS = Mid(n, LTR1 - HC, 1)
-                            UnShaped = JK(BIS)
+                            UnShaped = CodeOf(BIS)
 
                             If UnShaped = "0644" Or UnShaped = "FEDD" Then
                                 If LTR1 - 1 > HC Then
                                     BIS = Mid(n, LTR1 - HC - 1, 1)
-                                    UnShaped = JK(BIS)
+                                    UnShaped = CodeOf(BIS)
 
                                     If UnShaped = "0644" Or UnShaped = "FEDD" Then
-                                        If JT(DAT, LTR1 - HC - 1, "Perv") = 0 Then
-                                            HRF = MU("FDF2")
+                                        If JoinsNeighbour(DAT, LTR1 - HC - 1, "Perv") = 0 Then
+                                            HRF = CharOf("FDF2")
                                             LTR1 = LTR1 - 2
                                         End If
                                     End If
@@ -449,12 +450,12 @@ Partial Public Class Application
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        Dim SS As Object = DK.SystemService
+        Dim SS As Object = Catia.SystemService
 
         Dim OK1 As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
         Dim OK2 As String = LF("tE24MBsd9W7pcQ0mCLRz1A==", "MelveNor")
 
-        SS.ExecuteScript(LM, 1, OK1, OK2, CMD)
+        SS.ExecuteScript(ScriptLibrary, catScriptLibraryTypeDirectory, OK1, OK2, CMD)
         ' Resume Next kept going past any failed step, so Err still holds the failure.
         If Err.Number <> 0 Then
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

@@ -12,7 +12,7 @@ Partial Public Class Application
         On Error Resume Next
         Err.Clear()
         Dim WB As Object
-        WB = DK.ActiveDocument
+        WB = Catia.ActiveDocument
         If Err.Number <> 0 Then
             MessageBox.Show(LF("0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -24,7 +24,7 @@ Partial Public Class Application
             Exit Sub
         End If
         Dim CT As Object
-        CT = DK.ActiveDocument.Selection
+        CT = Catia.ActiveDocument.Selection
 
         ' Exactly one selected item is required; zero or several items show a message and stop.
         If CT.Count = 0 Then
@@ -76,8 +76,8 @@ Partial Public Class Application
                 ' Reads the line from its last character to its first; with FE = 5, RX = 1 reads
                 ' position 5 and RX = 5 reads position 1.
                 C6 = Mid(LX, FE - RX + 1, 1)
-                XA = JK(C6)
-                If Not XL.Contains(XA) Then
+                XA = CodeOf(C6)
+                If Not AnyFormCodes.Contains(XA) Then
                     If XA = "0020" Then
                         If C3 = "" Then
                             T9 &= C6
@@ -89,9 +89,9 @@ Partial Public Class Application
                                 UF = False
                             Else
                                 VY = Mid(LX, FE - RX, 1)
-                                U3 = JK(VY)
-                                For J1 = 0 To XL.Length - 1
-                                    If U3 = XL(J1) Then
+                                U3 = CodeOf(VY)
+                                For J1 = 0 To AnyFormCodes.Length - 1
+                                    If U3 = AnyFormCodes(J1) Then
                                         UF = True
                                         Exit For
                                     End If
@@ -101,8 +101,8 @@ Partial Public Class Application
                                 T9 &= C3 & C6
                                 C3 = ""
                             Else
-                                ' Characters outside XL are prepended to C3, so once a run is
-                                ' flushed it keeps its original left-to-right order inside the
+                                ' Characters outside AnyFormCodes are prepended to C3, so once a run
+                                ' is flushed it keeps its original left-to-right order inside the
                                 ' reversed line.
                                 C3 = C6 & C3
                             End If
@@ -115,13 +115,13 @@ Partial Public Class Application
                         T9 &= C3
                         C3 = ""
                     End If
-                    If Not OT.Contains(XA) And Not YO.Contains(XA) Then
-                        ' ZE is looked up at the index of XA in XL, so the two arrays must stay
-                        ' parallel in length and order.
-                        C6 = MU(ZE(Array.IndexOf(XL, XA)))
+                    If Not FixedFormCodes.Contains(XA) And Not LigatureCodes.Contains(XA) Then
+                        ' BaseLetterCodes is looked up at the index of XA in AnyFormCodes, so the
+                        ' two arrays must stay parallel in length and order.
+                        C6 = CharOf(BaseLetterCodes(Array.IndexOf(AnyFormCodes, XA)))
                         T9 &= C6
                     Else
-                        If YO.Contains(XA) Then
+                        If LigatureCodes.Contains(XA) Then
                             If XA = "FDF2" Then
                                 ' This code expands to three characters; the second pass adds two
                                 ' extra font entries for it.
@@ -150,36 +150,36 @@ Partial Public Class Application
                                 T9 &= "ل" & C6
                             End If
                         Else
-                            If OT.Contains(XA) Then
+                            If FixedFormCodes.Contains(XA) Then
                                 Select Case XA
                                     Case "E818"
-                                        C6 = MU("064B")
+                                        C6 = CharOf("064B")
                                     Case "FC5E"
-                                        C6 = MU("064C")
+                                        C6 = CharOf("064C")
                                     Case "FC5F"
-                                        C6 = MU("064D")
+                                        C6 = CharOf("064D")
                                     Case "FC60"
-                                        C6 = MU("064E")
+                                        C6 = CharOf("064E")
                                     Case "FC61"
-                                        C6 = MU("064F")
+                                        C6 = CharOf("064F")
                                     Case "FC62"
-                                        C6 = MU("0650")
+                                        C6 = CharOf("0650")
                                     Case "E82A"
-                                        C6 = MU("E823")
+                                        C6 = CharOf("E823")
                                     Case "E82B"
-                                        C6 = MU("E824")
+                                        C6 = CharOf("E824")
                                     Case "E82D"
-                                        C6 = MU("E827")
+                                        C6 = CharOf("E827")
                                     Case "E828"
-                                        C6 = MU("E820")
+                                        C6 = CharOf("E820")
                                     Case "E829"
-                                        C6 = MU("E821")
+                                        C6 = CharOf("E821")
                                     Case "E82C"
-                                        C6 = MU("E826")
+                                        C6 = CharOf("E826")
                                 End Select
                                 ' The 0651 code is written before the mapped mark, so each of
                                 ' these codes also yields two characters.
-                                T9 &= MU("0651") & C6
+                                T9 &= CharOf("0651") & C6
                             End If
                         End If
                     End If
@@ -202,8 +202,8 @@ Partial Public Class Application
         For RX = 1 To FE
             C6 = Mid(LX, RX, 1)
             If C6 <> vbLf Then
-                XA = JK(C6)
-                If Not XL.Contains(XA) Then
+                XA = CodeOf(C6)
+                If Not AnyFormCodes.Contains(XA) Then
                     If XA = "0020" Then
                         If C3 = "" Then
                             T9 &= C6
@@ -213,9 +213,9 @@ Partial Public Class Application
                             If RX > 1 Then
                                 UF = False
                                 VY = Mid(LX, RX - 1, 1)
-                                U3 = JK(VY)
-                                For J1 = 0 To XL.Length - 1
-                                    If U3 = XL(J1) Then
+                                U3 = CodeOf(VY)
+                                For J1 = 0 To AnyFormCodes.Length - 1
+                                    If U3 = AnyFormCodes(J1) Then
                                         UF = True
                                         Exit For
                                     End If
@@ -238,8 +238,8 @@ Partial Public Class Application
                                     ' the first pass. A space that ends the run was written before
                                     ' the run there, so AH is shifted up by one and its entry goes
                                     ' in at AH(1), the front of the run.
-                                    U3 = JK(Mid(LX, RX + 1).TrimStart(" "c) & vbLf)
-                                    If U3 = "000A" Or XL.Contains(U3) Then
+                                    U3 = CodeOf(Mid(LX, RX + 1).TrimStart(" "c) & vbLf)
+                                    If U3 = "000A" Or AnyFormCodes.Contains(U3) Then
                                         For IX As Integer = UBound(AH) To 1 Step -1
                                             AH(IX) = AH(IX - 1)
                                         Next
@@ -271,13 +271,13 @@ Partial Public Class Application
                     ' equal.
                     ReDim Preserve FZ(UBound(FZ) + 1)
                     FZ(UBound(FZ)) = KS(TB, RX)
-                    If OT.Contains(XA) Then
+                    If FixedFormCodes.Contains(XA) Then
                         If XA = "E818" Or XA = "FC5E" Or XA = "FC5F" Or XA = "FC60" Or XA = "FC61" Or XA = "FC62" Or XA = "E82A" Or XA = "E82B" Or XA = "E82D" Or XA = "E828" Or XA = "E829" Or XA = "E82C" Then
                             ReDim Preserve FZ(UBound(FZ) + 1)
                             FZ(UBound(FZ)) = FZ(UBound(FZ) - 1)
                         End If
                     End If
-                    If YO.Contains(XA) Then
+                    If LigatureCodes.Contains(XA) Then
                         If XA = "FDF2" Then
                             ReDim Preserve FZ(UBound(FZ) + 1)
                             FZ(UBound(FZ)) = FZ(UBound(FZ) - 1)

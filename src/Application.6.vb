@@ -14,7 +14,7 @@ Partial Public Class Application
         ' and stop; any other failure skips the script and is shown in place of the success message.
         On Error Resume Next
         Err.Clear()
-        Dim Doc = DK.ActiveDocument
+        Dim Doc = Catia.ActiveDocument
         If Err.Number <> 0 Then
             MessageBox.Show(LF("0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
@@ -24,7 +24,7 @@ Partial Public Class Application
             MessageBox.Show(LF("ksGhmWaPBSWtUV/lvDX2urqJgq8xBxNOqllok+n2vTiaBcbL96Hnrj7zpYQpTkxB", "MelveNor") & vbCrLf & LF("R71bup5u6t2rrNbXB9vNOs3FdyAXHR6GwhsaAd3Lwjdvjop1eISqdjdyZQfuVeX5", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim SP1 = DK.ActiveDocument.Selection
+        Dim SP1 = Catia.ActiveDocument.Selection
         ' The result is written to exactly one selected element, and its type name must match the
         ' expected one.
         If SP1.Count = 0 Then
@@ -51,7 +51,7 @@ Partial Public Class Application
         Dim FontColOrg(0) As FontProperty
         Dim Iteration As Short = 0
         ' Each line is read from its last character to its first and appended in that order, so
-        ' Writing holds the line reversed. Characters outside JR are gathered into
+        ' Writing holds the line reversed. Characters outside LetterCodes are gathered into
         ' CaractereNextIsorlateBeforCar and flushed as one block, so a run such as digits keeps
         ' its original left-to-right order.
         For Each Selectline0 As String In TextEditor.Lines
@@ -67,12 +67,12 @@ Partial Public Class Application
                 TextEditor.SelectionStart = n
                 TextEditor.SelectionLength = 1
                 CaractereString = TextEditor.SelectedText
-                CaractereOrg = JK(CaractereString)
-                If Not JR.Contains(CaractereOrg) Then
+                CaractereOrg = CodeOf(CaractereString)
+                If Not LetterCodes.Contains(CaractereOrg) Then
                     If CaractereOrg = "0020" Then
-                        ' A space with nothing pending is emitted directly. While a run is
-                        ' pending, a space joins the run unless the character before it is in JR,
-                        ' so a space between two outside characters keeps the run together.
+                        ' A space with nothing pending is emitted directly. While a run is pending,
+                        ' a space joins the run unless the character before it is in LetterCodes, so
+                        ' a space between two outside characters keeps the run together.
                         If CaractereNextIsorlateBeforCar = "" Then
                             Writing = Writing & CaractereString
                             ReDim Preserve FontCol(UBound(FontCol) + 1)
@@ -83,8 +83,8 @@ Partial Public Class Application
                                 ' just before n in the line. When n - Iteration is 3, this returns
                                 ' the character at 0-based index 2.
                                 CaractererAhed = Mid(Selectline, n - Iteration, 1)
-                                CaractererAhedOrgBin = JK(CaractererAhed)
-                                If JR.Contains(CaractererAhedOrgBin) Then
+                                CaractererAhedOrgBin = CodeOf(CaractererAhed)
+                                If LetterCodes.Contains(CaractererAhedOrgBin) Then
                                     Writing = Writing & CaractereNextIsorlateBeforCar & CaractereString
                                     CaractereNextIsorlateBeforCar = ""
                                     ' Slot 0 of FontColOrg and FontCol is a placeholder, so
@@ -117,7 +117,7 @@ Partial Public Class Application
                         FontColOrg(UBound(FontColOrg)) = DP()
                     End If
                 Else
-                    If Not OT.Contains(CaractereOrg) Then
+                    If Not FixedFormCodes.Contains(CaractereOrg) Then
                         ' The first character of a line has no predecessor, so mPerv is forced to
                         ' 0. The last has no successor, so mPNext is forced to 0. A one-character
                         ' line matches the first case and is left unshaped, because the length
@@ -126,120 +126,121 @@ Partial Public Class Application
                             Case Iteration
                                 If Selectline0Length > 1 Then
                                     mPerv = 0
-                                    ' The position passed to JT is 1-based within the line.
-                                    mPNext = JT(Selectline, n - Iteration + 1, "Next")
-                                    mmm1 = UW(Array.IndexOf(JR, CaractereOrg)).NW
-                                    If mmm1 = 0 Then CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U1)
+                                    ' The position passed to JoinsNeighbour is 1-based within the
+                                    ' line.
+                                    mPNext = JoinsNeighbour(Selectline, n - Iteration + 1, "Next")
+                                    mmm1 = LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).DualJoining
+                                    If mmm1 = 0 Then CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Isolated)
                                     If mmm1 = 1 Then
                                         If mPNext = 1 Then
-                                            CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U3)
+                                            CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Initial)
                                         Else
-                                            CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U1)
+                                            CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Isolated)
                                         End If
                                     End If
                                 End If
                             Case Iteration + Selectline0Length - 1
                                 If Selectline0Length > 1 Then
-                                    mPerv = JT(Selectline, n - Iteration + 1, "Perv")
+                                    mPerv = JoinsNeighbour(Selectline, n - Iteration + 1, "Perv")
                                     mPNext = 0
-                                    mmm1 = UW(Array.IndexOf(JR, CaractereOrg)).NW
+                                    mmm1 = LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).DualJoining
                                     If mPerv = 0 Then
-                                        If mmm1 = 0 Then CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U1)
+                                        If mmm1 = 0 Then CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Isolated)
                                         If mmm1 = 1 Then
                                             If mPNext = 1 Then
-                                                CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U3)
+                                                CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Initial)
                                             Else
-                                                CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U1)
+                                                CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Isolated)
                                             End If
                                         End If
                                     End If
                                     If mPerv = 1 Then
-                                        If mmm1 = 0 Then CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U2)
+                                        If mmm1 = 0 Then CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Final)
                                         If mmm1 = 1 Then
                                             If mPNext = 1 Then
-                                                CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U4)
+                                                CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Medial)
                                             Else
-                                                CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U2)
+                                                CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Final)
                                             End If
                                         End If
                                     End If
                                 End If
                             Case Else
-                                mPerv = JT(Selectline, n - Iteration + 1, "Perv")
-                                mPNext = JT(Selectline, n - Iteration + 1, "Next")
-                                mmm1 = UW(Array.IndexOf(JR, CaractereOrg)).NW
-                                ' Field choice: U1 when neither side counts, U3 when only the next
-                                ' side counts and NW is 1, U2 when the previous side counts, and
-                                ' U4 when both count and NW is 1. With NW 0 the next side is
-                                ' ignored.
+                                mPerv = JoinsNeighbour(Selectline, n - Iteration + 1, "Perv")
+                                mPNext = JoinsNeighbour(Selectline, n - Iteration + 1, "Next")
+                                mmm1 = LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).DualJoining
+                                ' Field choice: Isolated when neither side counts, Initial when only
+                                ' the next side counts and DualJoining is 1, Final when the previous
+                                ' side counts, and Medial when both count and DualJoining is 1. With
+                                ' DualJoining 0 the next side is ignored.
                                 If mPerv = 0 Then
-                                    If mmm1 = 0 Then CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U1)
+                                    If mmm1 = 0 Then CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Isolated)
                                     If mmm1 = 1 Then
                                         If mPNext = 1 Then
-                                            CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U3)
+                                            CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Initial)
                                         Else
-                                            CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U1)
+                                            CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Isolated)
                                         End If
                                     End If
                                 End If
                                 If mPerv = 1 Then
-                                    If mmm1 = 0 Then CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U2)
+                                    If mmm1 = 0 Then CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Final)
                                     If mmm1 = 1 Then
                                         If mPNext = 1 Then
-                                            CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U4)
+                                            CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Medial)
                                         Else
-                                            CaractereString = MU(UW(Array.IndexOf(JR, CaractereOrg)).U2)
+                                            CaractereString = CharOf(LetterForms(Array.IndexOf(LetterCodes, CaractereOrg)).Final)
                                         End If
                                     End If
                                 End If
                         End Select
                     Else
-                        ' Only these marks can merge with a preceding shadda. Other OT members are
-                        ' passed through unchanged.
+                        ' Only these marks can merge with a preceding shadda. Other FixedFormCodes
+                        ' members are passed through unchanged.
                         If CaractereOrg = "064B" Or CaractereOrg = "064C" Or CaractereOrg = "064D" Or CaractereOrg = "064E" Or CaractereOrg = "064F" Or CaractereOrg = "0650" Or CaractereOrg = "E823" Or CaractereOrg = "E824" Or CaractereOrg = "E827" Or CaractereOrg = "E820" Or CaractereOrg = "E821" Or CaractereOrg = "E826" Then
                             If n > Iteration Then
                                 CaractererAhed = Mid(Selectline, n - Iteration, 1)
-                                CaractererAhedOrgBin = JK(CaractererAhed)
+                                CaractererAhedOrgBin = CodeOf(CaractererAhed)
                                 If CaractererAhedOrgBin = "0651" Then
                                     Select Case CaractereOrg
                                         Case "064B"
-                                            CaractereString = MU("E818")
+                                            CaractereString = CharOf("E818")
                                             ' Lowering the loop variable makes the next pass skip
                                             ' the shadda (U+0651) just merged into this mark, so
                                             ' it is not output a second time.
                                             n = n - 1
                                         Case "064C"
-                                            CaractereString = MU("FC5E")
+                                            CaractereString = CharOf("FC5E")
                                             n = n - 1
                                         Case "064D"
-                                            CaractereString = MU("FC5F")
+                                            CaractereString = CharOf("FC5F")
                                             n = n - 1
                                         Case "064E"
-                                            CaractereString = MU("FC60")
+                                            CaractereString = CharOf("FC60")
                                             n = n - 1
                                         Case "064F"
-                                            CaractereString = MU("FC61")
+                                            CaractereString = CharOf("FC61")
                                             n = n - 1
                                         Case "0650"
-                                            CaractereString = MU("FC62")
+                                            CaractereString = CharOf("FC62")
                                             n = n - 1
                                         Case "E823"
-                                            CaractereString = MU("E82A")
+                                            CaractereString = CharOf("E82A")
                                             n = n - 1
                                         Case "E824"
-                                            CaractereString = MU("E82B")
+                                            CaractereString = CharOf("E82B")
                                             n = n - 1
                                         Case "E827"
-                                            CaractereString = MU("E82D")
+                                            CaractereString = CharOf("E82D")
                                             n = n - 1
                                         Case "E820"
-                                            CaractereString = MU("E828")
+                                            CaractereString = CharOf("E828")
                                             n = n - 1
                                         Case "E821"
-                                            CaractereString = MU("E829")
+                                            CaractereString = CharOf("E829")
                                             n = n - 1
                                         Case "E826"
-                                            CaractereString = MU("E82C")
+                                            CaractereString = CharOf("E82C")
                                             n = n - 1
                                     End Select
                                 End If
@@ -248,62 +249,62 @@ Partial Public Class Application
                     End If
                     ' The code is taken again from the shaped string, so the ligature checks below
                     ' see the contextual form, not the typed character.
-                    CaractereOrg = JK(CaractereString)
+                    CaractereOrg = CodeOf(CaractereString)
                     ' A final alef form preceded by lam becomes one lam-alef ligature. The
                     ' isolated or final form is picked by the lam's own left neighbour, and n is
                     ' lowered so the lam is skipped.
                     If CaractereOrg = "FE82" Or CaractereOrg = "FE84" Or CaractereOrg = "FE88" Or CaractereOrg = "FE8E" Then
                         If n > Iteration Then
                             CaractererAhed = Mid(Selectline, n - Iteration, 1)
-                            CaractererAhedOrgBin = JK(CaractererAhed)
+                            CaractererAhedOrgBin = CodeOf(CaractererAhed)
                             If CaractererAhedOrgBin = "0644" Or CaractererAhedOrgBin = "FEDD" Then
                                 Select Case CaractereOrg
                                     Case "FE82"
-                                        If JT(Selectline, n - Iteration, "Perv") = 0 Then
-                                            CaractereString = MU("FEF5")
+                                        If JoinsNeighbour(Selectline, n - Iteration, "Perv") = 0 Then
+                                            CaractereString = CharOf("FEF5")
                                         Else
-                                            CaractereString = MU("FEF6")
+                                            CaractereString = CharOf("FEF6")
                                         End If
                                         n = n - 1
                                     Case "FE84"
-                                        If JT(Selectline, n - Iteration, "Perv") = 0 Then
-                                            CaractereString = MU("FEF7")
+                                        If JoinsNeighbour(Selectline, n - Iteration, "Perv") = 0 Then
+                                            CaractereString = CharOf("FEF7")
                                         Else
-                                            CaractereString = MU("FEF8")
+                                            CaractereString = CharOf("FEF8")
                                         End If
                                         n = n - 1
                                     Case "FE88"
-                                        If JT(Selectline, n - Iteration, "Perv") = 0 Then
-                                            CaractereString = MU("FEF9")
+                                        If JoinsNeighbour(Selectline, n - Iteration, "Perv") = 0 Then
+                                            CaractereString = CharOf("FEF9")
                                         Else
-                                            CaractereString = MU("FEFA")
+                                            CaractereString = CharOf("FEFA")
                                         End If
                                         n = n - 1
                                     Case "FE8E"
-                                        If JT(Selectline, n - Iteration, "Perv") = 0 Then
-                                            CaractereString = MU("FEFB")
+                                        If JoinsNeighbour(Selectline, n - Iteration, "Perv") = 0 Then
+                                            CaractereString = CharOf("FEFB")
                                         Else
-                                            CaractereString = MU("FEFC")
+                                            CaractereString = CharOf("FEFC")
                                         End If
                                         n = n - 1
                                 End Select
                             End If
                         End If
                     End If
-                    CaractereOrg = JK(CaractereString)
+                    CaractereOrg = CodeOf(CaractereString)
                     ' A final heh preceded by two lams becomes the single ligature U+FDF2. Both
                     ' lams are consumed, so n is lowered by 2.
                     If CaractereOrg = "FEEA" Then
                         If n > Iteration Then
                             CaractererAhed = Mid(Selectline, n - Iteration, 1)
-                            CaractererAhedOrgBin = JK(CaractererAhed)
+                            CaractererAhedOrgBin = CodeOf(CaractererAhed)
                             If CaractererAhedOrgBin = "0644" Or CaractererAhedOrgBin = "FEDD" Then
                                 If n - 1 > Iteration Then
                                     CaractererAhed = Mid(Selectline, n - Iteration - 1, 1)
-                                    CaractererAhedOrgBin = JK(CaractererAhed)
+                                    CaractererAhedOrgBin = CodeOf(CaractererAhed)
                                     If CaractererAhedOrgBin = "0644" Or CaractererAhedOrgBin = "FEDD" Then
-                                        If JT(Selectline, n - Iteration - 1, "Perv") = 0 Then
-                                            CaractereString = MU("FDF2")
+                                        If JoinsNeighbour(Selectline, n - Iteration - 1, "Perv") = 0 Then
+                                            CaractereString = CharOf("FDF2")
                                             n = n - 2
                                         End If
                                     End If
@@ -329,8 +330,8 @@ Partial Public Class Application
                     End If
                 End If
             Next
-            ' This flushes a run still pending at the start of the line, where no JR character
-            ' closed it.
+            ' This flushes a run still pending at the start of the line, where no LetterCodes
+            ' character closed it.
             If CaractereNextIsorlateBeforCar <> "" Then
                 Writing = Writing & CaractereNextIsorlateBeforCar
                 CaractereNextIsorlateBeforCar = ""
@@ -381,10 +382,10 @@ Partial Public Class Application
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        Dim Runprogram = DK.SystemService
+        Dim Runprogram = Catia.SystemService
         Dim macro_path As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
         Dim macro_name As String = LF("g6yzJ3xagZZrCGXJ3FKfmw==", "MelveNor")
-        Runprogram.ExecuteScript(LM, 1, macro_path, macro_name, ValueToPass)
+        Runprogram.ExecuteScript(ScriptLibrary, catScriptLibraryTypeDirectory, macro_path, macro_name, ValueToPass)
         ' Resume Next kept going past any failed step, so Err still holds the failure.
         If Err.Number <> 0 Then
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)

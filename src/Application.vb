@@ -20,15 +20,15 @@ Partial Public Class Application
     End Sub
 
     ''' <summary>
-    ''' Connects the control to its host. When CATIA can't be had DK stays Nothing, and Create, Apply
-    ''' and Select Text For Edit show their "no document" message.
+    ''' Connects the control to its host. When CATIA can't be had Catia stays Nothing, and Create,
+    ''' Apply and Select Text For Edit show their "no document" message.
     ''' </summary>
     Private Sub Application_Load(ByVal sender As Object, ByVal e As EventArgs) Handles Me.Load
         On Error Resume Next
         FileTitleBox.SelectedIndex = 0
-        LM = My.Application.Info.DirectoryPath
-        TC = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
-        DK = CreateObject("CATIA.Application")
+        ScriptLibrary = My.Application.Info.DirectoryPath
+        DocumentsFolder = Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments)
+        Catia = CreateObject("CATIA.Application")
     End Sub
 
     'UserControl overrides dispose to clean up the component list.
@@ -166,7 +166,7 @@ Partial Public Class Application
     Friend WithEvents DG As System.Windows.Forms.Button
     Friend WithEvents MK As System.Windows.Forms.Button
 
-    Dim BC As String = ""
+    Dim CurrentFile As String = ""
     Dim CD As Short = 0
     ''' <summary>
     ''' DC and JG start as Nothing, so code that switches input language must handle the case where

@@ -4,144 +4,144 @@ Imports System.Security.Cryptography
 Imports System.Text
 Module Module1
     Public Class CharProperty
-        Public NW As Short
-        Public U1 As String
-        Public U2 As String
-        Public U3 As String
-        Public U4 As String
+        Public DualJoining As Short
+        Public Isolated As String
+        Public Final As String
+        Public Initial As String
+        Public Medial As String
     End Class
-    Public DK As Object
+    Public Catia As Object
     Public FL As Boolean = False
     Public MF As String
     Public HF As Long
-    Public LM As String = ""
+    Public ScriptLibrary As String = ""
     Public XS As String = ""
-    Public TC As String = ""
+    Public DocumentsFolder As String = ""
     Public ND As Object
     Public CU As String = ""
     Public DF As New Form
     Public NR As Boolean
     Public Const catScriptLibraryTypeDirectory = 1
 #Region "Characters"
-    Public UW() As CharProperty = _
-        {New CharProperty With {.NW = 0, .U1 = "0640", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "064B", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "064C", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "064D", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "064E", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "064F", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0650", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0651", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0652", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E820", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E821", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E822", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E823", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E824", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E825", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E826", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E827", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E828", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E829", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E82A", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E82B", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E82C", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E82D", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FC60", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FC61", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "E818", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FC5E", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FC62", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FC5F", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0621", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "060C", .U2 = "", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0622", .U2 = "FE82", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FE81", .U2 = "FE82", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0623", .U2 = "FE84", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FE83", .U2 = "FE84", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0624", .U2 = "FE86", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FE85", .U2 = "FE86", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0625", .U2 = "FE88", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FE87", .U2 = "FE88", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 1, .U1 = "0626", .U2 = "FE8A", .U3 = "FE8B", .U4 = "FE8C"},
-         New CharProperty With {.NW = 1, .U1 = "FE89", .U2 = "FE8A", .U3 = "FE8B", .U4 = "FE8C"},
-         New CharProperty With {.NW = 0, .U1 = "0627", .U2 = "FE8E", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FE8D", .U2 = "FE8E", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 1, .U1 = "0628", .U2 = "FE90", .U3 = "FE91", .U4 = "FE92"},
-         New CharProperty With {.NW = 1, .U1 = "FE8F", .U2 = "FE90", .U3 = "FE91", .U4 = "FE92"},
-         New CharProperty With {.NW = 1, .U1 = "067E", .U2 = "FB57", .U3 = "FB58", .U4 = "FB59"},
-         New CharProperty With {.NW = 1, .U1 = "FB56", .U2 = "FB57", .U3 = "FB58", .U4 = "FB59"},
-         New CharProperty With {.NW = 1, .U1 = "062A", .U2 = "FE96", .U3 = "FE97", .U4 = "FE98"},
-         New CharProperty With {.NW = 1, .U1 = "FE95", .U2 = "FE96", .U3 = "FE97", .U4 = "FE98"},
-         New CharProperty With {.NW = 1, .U1 = "062B", .U2 = "FE9A", .U3 = "FE9B", .U4 = "FE9C"},
-         New CharProperty With {.NW = 1, .U1 = "FE99", .U2 = "FE9A", .U3 = "FE9B", .U4 = "FE9C"},
-         New CharProperty With {.NW = 1, .U1 = "062C", .U2 = "FE9E", .U3 = "FE9F", .U4 = "FEA0"},
-         New CharProperty With {.NW = 1, .U1 = "FE9D", .U2 = "FE9E", .U3 = "FE9F", .U4 = "FEA0"},
-         New CharProperty With {.NW = 1, .U1 = "0686", .U2 = "FB7B", .U3 = "FB7C", .U4 = "FB7D"},
-         New CharProperty With {.NW = 1, .U1 = "FB7A", .U2 = "FB7B", .U3 = "FB7C", .U4 = "FB7D"},
-         New CharProperty With {.NW = 1, .U1 = "062D", .U2 = "FEA2", .U3 = "FEA3", .U4 = "FEA4"},
-         New CharProperty With {.NW = 1, .U1 = "FEA1", .U2 = "FEA2", .U3 = "FEA3", .U4 = "FEA4"},
-         New CharProperty With {.NW = 1, .U1 = "062E", .U2 = "FEA6", .U3 = "FEA7", .U4 = "FEA8"},
-         New CharProperty With {.NW = 1, .U1 = "FEA5", .U2 = "FEA6", .U3 = "FEA7", .U4 = "FEA8"},
-         New CharProperty With {.NW = 0, .U1 = "062F", .U2 = "FEAA", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FEA9", .U2 = "FEAA", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0630", .U2 = "FEAC", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FEAB", .U2 = "FEAC", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0631", .U2 = "FEAE", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FEAD", .U2 = "FEAE", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0632", .U2 = "FEB0", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FEAF", .U2 = "FEB0", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "0698", .U2 = "FB8B", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FB8A", .U2 = "FB8B", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 1, .U1 = "0633", .U2 = "FEB2", .U3 = "FEB3", .U4 = "FEB4"},
-         New CharProperty With {.NW = 1, .U1 = "FEB1", .U2 = "FEB2", .U3 = "FEB3", .U4 = "FEB4"},
-         New CharProperty With {.NW = 1, .U1 = "0634", .U2 = "FEB6", .U3 = "FEB7", .U4 = "FEB8"},
-         New CharProperty With {.NW = 1, .U1 = "FEB5", .U2 = "FEB6", .U3 = "FEB7", .U4 = "FEB8"},
-         New CharProperty With {.NW = 1, .U1 = "0635", .U2 = "FEBA", .U3 = "FEBB", .U4 = "FEBC"},
-         New CharProperty With {.NW = 1, .U1 = "FEB9", .U2 = "FEBA", .U3 = "FEBB", .U4 = "FEBC"},
-         New CharProperty With {.NW = 1, .U1 = "0636", .U2 = "FEBE", .U3 = "FEBF", .U4 = "FEC0"},
-         New CharProperty With {.NW = 1, .U1 = "FEBD", .U2 = "FEBE", .U3 = "FEBF", .U4 = "FEC0"},
-         New CharProperty With {.NW = 1, .U1 = "0637", .U2 = "FEC2", .U3 = "FEC3", .U4 = "FEC4"},
-         New CharProperty With {.NW = 1, .U1 = "FEC1", .U2 = "FEC2", .U3 = "FEC3", .U4 = "FEC4"},
-         New CharProperty With {.NW = 1, .U1 = "0638", .U2 = "FEC6", .U3 = "FEC7", .U4 = "FEC8"},
-         New CharProperty With {.NW = 1, .U1 = "FEC5", .U2 = "FEC6", .U3 = "FEC7", .U4 = "FEC8"},
-         New CharProperty With {.NW = 1, .U1 = "0639", .U2 = "FECA", .U3 = "FECB", .U4 = "FECC"},
-         New CharProperty With {.NW = 1, .U1 = "FEC9", .U2 = "FECA", .U3 = "FECB", .U4 = "FECC"},
-         New CharProperty With {.NW = 1, .U1 = "063A", .U2 = "FECE", .U3 = "FECF", .U4 = "FED0"},
-         New CharProperty With {.NW = 1, .U1 = "FECD", .U2 = "FECE", .U3 = "FECF", .U4 = "FED0"},
-         New CharProperty With {.NW = 1, .U1 = "0641", .U2 = "FED2", .U3 = "FED3", .U4 = "FED4"},
-         New CharProperty With {.NW = 1, .U1 = "FED1", .U2 = "FED2", .U3 = "FED3", .U4 = "FED4"},
-         New CharProperty With {.NW = 1, .U1 = "0642", .U2 = "FED6", .U3 = "FED7", .U4 = "FED8"},
-         New CharProperty With {.NW = 1, .U1 = "FED5", .U2 = "FED6", .U3 = "FED7", .U4 = "FED8"},
-         New CharProperty With {.NW = 1, .U1 = "0643", .U2 = "FB8F", .U3 = "FB90", .U4 = "FB91"},
-         New CharProperty With {.NW = 1, .U1 = "06A9", .U2 = "FB8F", .U3 = "FB90", .U4 = "FB91"},
-         New CharProperty With {.NW = 1, .U1 = "FB8E", .U2 = "FB8F", .U3 = "FB90", .U4 = "FB91"},
-         New CharProperty With {.NW = 1, .U1 = "FED9", .U2 = "FB8F", .U3 = "FB90", .U4 = "FB91"},
-         New CharProperty With {.NW = 1, .U1 = "06AF", .U2 = "FB93", .U3 = "FB94", .U4 = "FB95"},
-         New CharProperty With {.NW = 1, .U1 = "FB92", .U2 = "FB93", .U3 = "FB94", .U4 = "FB95"},
-         New CharProperty With {.NW = 1, .U1 = "0644", .U2 = "FEDE", .U3 = "FEDF", .U4 = "FEE0"},
-         New CharProperty With {.NW = 1, .U1 = "FEDD", .U2 = "FEDE", .U3 = "FEDF", .U4 = "FEE0"},
-         New CharProperty With {.NW = 1, .U1 = "0645", .U2 = "FEE2", .U3 = "FEE3", .U4 = "FEE4"},
-         New CharProperty With {.NW = 1, .U1 = "FEE1", .U2 = "FEE2", .U3 = "FEE3", .U4 = "FEE4"},
-         New CharProperty With {.NW = 1, .U1 = "0646", .U2 = "FEE6", .U3 = "FEE7", .U4 = "FEE8"},
-         New CharProperty With {.NW = 1, .U1 = "FEE5", .U2 = "FEE6", .U3 = "FEE7", .U4 = "FEE8"},
-         New CharProperty With {.NW = 0, .U1 = "0648", .U2 = "FEEE", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FEED", .U2 = "FEEE", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 1, .U1 = "0647", .U2 = "FEEA", .U3 = "FEEB", .U4 = "FEEC"},
-         New CharProperty With {.NW = 1, .U1 = "FEE9", .U2 = "FEEA", .U3 = "FEEB", .U4 = "FEEC"},
-         New CharProperty With {.NW = 0, .U1 = "0629", .U2 = "FBA5", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "06C0", .U2 = "FBA5", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FBA4", .U2 = "FBA5", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 0, .U1 = "FE93", .U2 = "FBA5", .U3 = "", .U4 = ""},
-         New CharProperty With {.NW = 1, .U1 = "064A", .U2 = "FBFD", .U3 = "FBFE", .U4 = "FBFF"},
-         New CharProperty With {.NW = 1, .U1 = "06CC", .U2 = "FBFD", .U3 = "FBFE", .U4 = "FBFF"},
-         New CharProperty With {.NW = 1, .U1 = "FBFC", .U2 = "FBFD", .U3 = "FBFE", .U4 = "FBFF"},
-         New CharProperty With {.NW = 1, .U1 = "FEF1", .U2 = "FBFD", .U3 = "FBFE", .U4 = "FBFF"},
-         New CharProperty With {.NW = 1, .U1 = "0649", .U2 = "FEF0", .U3 = "FBFE", .U4 = "FBFF"},
-         New CharProperty With {.NW = 1, .U1 = "FEEF", .U2 = "FEF0", .U3 = "FBFE", .U4 = "FBFF"}
+    Public LetterForms() As CharProperty = _
+        {New CharProperty With {.DualJoining = 0, .Isolated = "0640", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "064B", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "064C", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "064D", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "064E", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "064F", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0650", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0651", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0652", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E820", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E821", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E822", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E823", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E824", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E825", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E826", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E827", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E828", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E829", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E82A", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E82B", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E82C", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E82D", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FC60", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FC61", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "E818", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FC5E", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FC62", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FC5F", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0621", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "060C", .Final = "", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0622", .Final = "FE82", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FE81", .Final = "FE82", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0623", .Final = "FE84", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FE83", .Final = "FE84", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0624", .Final = "FE86", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FE85", .Final = "FE86", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0625", .Final = "FE88", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FE87", .Final = "FE88", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0626", .Final = "FE8A", .Initial = "FE8B", .Medial = "FE8C"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FE89", .Final = "FE8A", .Initial = "FE8B", .Medial = "FE8C"},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0627", .Final = "FE8E", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FE8D", .Final = "FE8E", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0628", .Final = "FE90", .Initial = "FE91", .Medial = "FE92"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FE8F", .Final = "FE90", .Initial = "FE91", .Medial = "FE92"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "067E", .Final = "FB57", .Initial = "FB58", .Medial = "FB59"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FB56", .Final = "FB57", .Initial = "FB58", .Medial = "FB59"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "062A", .Final = "FE96", .Initial = "FE97", .Medial = "FE98"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FE95", .Final = "FE96", .Initial = "FE97", .Medial = "FE98"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "062B", .Final = "FE9A", .Initial = "FE9B", .Medial = "FE9C"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FE99", .Final = "FE9A", .Initial = "FE9B", .Medial = "FE9C"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "062C", .Final = "FE9E", .Initial = "FE9F", .Medial = "FEA0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FE9D", .Final = "FE9E", .Initial = "FE9F", .Medial = "FEA0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0686", .Final = "FB7B", .Initial = "FB7C", .Medial = "FB7D"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FB7A", .Final = "FB7B", .Initial = "FB7C", .Medial = "FB7D"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "062D", .Final = "FEA2", .Initial = "FEA3", .Medial = "FEA4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEA1", .Final = "FEA2", .Initial = "FEA3", .Medial = "FEA4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "062E", .Final = "FEA6", .Initial = "FEA7", .Medial = "FEA8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEA5", .Final = "FEA6", .Initial = "FEA7", .Medial = "FEA8"},
+         New CharProperty With {.DualJoining = 0, .Isolated = "062F", .Final = "FEAA", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FEA9", .Final = "FEAA", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0630", .Final = "FEAC", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FEAB", .Final = "FEAC", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0631", .Final = "FEAE", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FEAD", .Final = "FEAE", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0632", .Final = "FEB0", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FEAF", .Final = "FEB0", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0698", .Final = "FB8B", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FB8A", .Final = "FB8B", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0633", .Final = "FEB2", .Initial = "FEB3", .Medial = "FEB4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEB1", .Final = "FEB2", .Initial = "FEB3", .Medial = "FEB4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0634", .Final = "FEB6", .Initial = "FEB7", .Medial = "FEB8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEB5", .Final = "FEB6", .Initial = "FEB7", .Medial = "FEB8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0635", .Final = "FEBA", .Initial = "FEBB", .Medial = "FEBC"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEB9", .Final = "FEBA", .Initial = "FEBB", .Medial = "FEBC"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0636", .Final = "FEBE", .Initial = "FEBF", .Medial = "FEC0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEBD", .Final = "FEBE", .Initial = "FEBF", .Medial = "FEC0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0637", .Final = "FEC2", .Initial = "FEC3", .Medial = "FEC4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEC1", .Final = "FEC2", .Initial = "FEC3", .Medial = "FEC4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0638", .Final = "FEC6", .Initial = "FEC7", .Medial = "FEC8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEC5", .Final = "FEC6", .Initial = "FEC7", .Medial = "FEC8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0639", .Final = "FECA", .Initial = "FECB", .Medial = "FECC"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEC9", .Final = "FECA", .Initial = "FECB", .Medial = "FECC"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "063A", .Final = "FECE", .Initial = "FECF", .Medial = "FED0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FECD", .Final = "FECE", .Initial = "FECF", .Medial = "FED0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0641", .Final = "FED2", .Initial = "FED3", .Medial = "FED4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FED1", .Final = "FED2", .Initial = "FED3", .Medial = "FED4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0642", .Final = "FED6", .Initial = "FED7", .Medial = "FED8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FED5", .Final = "FED6", .Initial = "FED7", .Medial = "FED8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0643", .Final = "FB8F", .Initial = "FB90", .Medial = "FB91"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "06A9", .Final = "FB8F", .Initial = "FB90", .Medial = "FB91"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FB8E", .Final = "FB8F", .Initial = "FB90", .Medial = "FB91"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FED9", .Final = "FB8F", .Initial = "FB90", .Medial = "FB91"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "06AF", .Final = "FB93", .Initial = "FB94", .Medial = "FB95"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FB92", .Final = "FB93", .Initial = "FB94", .Medial = "FB95"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0644", .Final = "FEDE", .Initial = "FEDF", .Medial = "FEE0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEDD", .Final = "FEDE", .Initial = "FEDF", .Medial = "FEE0"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0645", .Final = "FEE2", .Initial = "FEE3", .Medial = "FEE4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEE1", .Final = "FEE2", .Initial = "FEE3", .Medial = "FEE4"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0646", .Final = "FEE6", .Initial = "FEE7", .Medial = "FEE8"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEE5", .Final = "FEE6", .Initial = "FEE7", .Medial = "FEE8"},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0648", .Final = "FEEE", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FEED", .Final = "FEEE", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0647", .Final = "FEEA", .Initial = "FEEB", .Medial = "FEEC"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEE9", .Final = "FEEA", .Initial = "FEEB", .Medial = "FEEC"},
+         New CharProperty With {.DualJoining = 0, .Isolated = "0629", .Final = "FBA5", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "06C0", .Final = "FBA5", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FBA4", .Final = "FBA5", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 0, .Isolated = "FE93", .Final = "FBA5", .Initial = "", .Medial = ""},
+         New CharProperty With {.DualJoining = 1, .Isolated = "064A", .Final = "FBFD", .Initial = "FBFE", .Medial = "FBFF"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "06CC", .Final = "FBFD", .Initial = "FBFE", .Medial = "FBFF"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FBFC", .Final = "FBFD", .Initial = "FBFE", .Medial = "FBFF"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEF1", .Final = "FBFD", .Initial = "FBFE", .Medial = "FBFF"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "0649", .Final = "FEF0", .Initial = "FBFE", .Medial = "FBFF"},
+         New CharProperty With {.DualJoining = 1, .Isolated = "FEEF", .Final = "FEF0", .Initial = "FBFE", .Medial = "FBFF"}
         }
 #End Region
-    Public JR() As String = {"0640", _
+    Public LetterCodes() As String = {"0640", _
                              "064B", _
                              "064C", _
                              "064D", _
@@ -256,7 +256,7 @@ Module Module1
                              "FEF1", _
                              "0649", _
                              "FEEF"}
-    Public OT() As String = {"0640", _
+    Public FixedFormCodes() As String = {"0640", _
                              "064B", _
                              "064C", _
                              "064D", _
@@ -287,7 +287,7 @@ Module Module1
                              "FC5F", _
                              "0621", _
                              "060C"}
-    Public VR() As String = {"2300", _
+    Public SymbolCodes() As String = {"2300", _
                              "2316", _
                              "00B1", _
                              "00B0", _
@@ -350,7 +350,7 @@ Module Module1
                              "F10F", _
                              "F115", _
                              "F116"}
-    Public XL() As String = {"0640", _
+    Public AnyFormCodes() As String = {"0640", _
                              "064B", _
                              "064C", _
                              "064D", _
@@ -572,8 +572,8 @@ Module Module1
                              "FEFB", _
                              "FEFC", _
                              "FDF2"}
-    Public YO() As String = {"FEF5", "FEF6", "FEF7", "FEF8", "FEF9", "FEFA", "FEFB", "FEFC", "FDF2"}
-    Public ZE() As String = {"0640", _
+    Public LigatureCodes() As String = {"FEF5", "FEF6", "FEF7", "FEF8", "FEF9", "FEFA", "FEFB", "FEFC", "FDF2"}
+    Public BaseLetterCodes() As String = {"0640", _
                              "064B", _
                              "064C", _
                              "064D", _
@@ -830,41 +830,41 @@ Module Module1
         Return Image.FromStream(New MemoryStream(FV))
     End Function
     ''' <summary>
-    ''' The code of the first character of TX as 4 upper-case hex digits, the form the tables hold.
+    ''' The code of text's first character as 4 upper-case hex digits, the form the tables hold.
     ''' </summary>
-    Function JK(ByVal TX As String) As String
-        Return Hex(AscW(TX)).PadLeft(4, "0"c)
+    Function CodeOf(ByVal text As String) As String
+        Return Hex(AscW(text)).PadLeft(4, "0"c)
     End Function
-    Function MU(ByVal CO As String) As String
-        Return ChrW(CInt("&H" & CO))
+    Function CharOf(ByVal code As String) As String
+        Return ChrW(CInt("&H" & code))
     End Function
     ''' <summary>
-    ''' 1 when the nearest character before ("Perv") or after ("Next") the 1-based position PS of LN,
-    ''' harakat marks passed over, joins the letter at PS; else 0.
+    ''' 1 when the nearest character before ("Perv") or after ("Next") the 1-based position of line,
+    ''' harakat marks passed over, joins the letter at position; else 0.
     ''' </summary>
-    Function JT(ByVal LN As String, ByVal PS As Integer, ByVal DR As String) As Short
-        Dim ST As Integer = If(DR = "Perv", -1, 1)
-        Dim IX As Integer = PS + ST
-        Do While IX >= 1 And IX <= LN.Length
-            Dim CD As String = JK(Mid(LN, IX, 1))
-            If CD = "0640" Then Return 1
-            If Not OT.Contains(CD) Or CD = "0621" Or CD = "060C" Then
-                If Not JR.Contains(CD) Or OT.Contains(CD) Then Return 0
-                If DR = "Perv" Then Return UW(Array.IndexOf(JR, CD)).NW
+    Function JoinsNeighbour(ByVal line As String, ByVal position As Integer, ByVal side As String) As Short
+        Dim stepBy As Integer = If(side = "Perv", -1, 1)
+        Dim index As Integer = position + stepBy
+        Do While index >= 1 And index <= line.Length
+            Dim code As String = CodeOf(Mid(line, index, 1))
+            If code = "0640" Then Return 1
+            If Not FixedFormCodes.Contains(code) Or code = "0621" Or code = "060C" Then
+                If Not LetterCodes.Contains(code) Or FixedFormCodes.Contains(code) Then Return 0
+                If side = "Perv" Then Return LetterForms(Array.IndexOf(LetterCodes, code)).DualJoining
                 Return 1
             End If
-            IX += ST
+            index += stepBy
         Loop
         Return 0
     End Function
     ''' <summary>
     ''' The family name of a font as CATIA names it, without its " (TrueType)" or " (OpenType)" suffix.
     ''' </summary>
-    Function QN(ByVal NM As String) As String
-        For Each SF As String In {" (TrueType)", " (OpenType)"}
-            If NM.EndsWith(SF) Then Return NM.Substring(0, NM.Length - SF.Length)
+    Function FamilyName(ByVal name As String) As String
+        For Each suffix As String In {" (TrueType)", " (OpenType)"}
+            If name.EndsWith(suffix) Then Return name.Substring(0, name.Length - suffix.Length)
         Next
-        Return NM
+        Return name
     End Function
     Function LF(ByVal KO As String, ByVal EV As String) As String
         Dim AR As New RijndaelManaged

@@ -10,8 +10,8 @@ Public Class CatiaTests
 
     <Fact>
     Public Sub LoadConnectsToCatiaAndShowsTheWholeControl()
-        Assert.IsType(Of CatiaApplication)(TALNORA.Module1.DK)
-        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), TALNORA.Module1.TC)
+        Assert.IsType(Of CatiaApplication)(TALNORA.Module1.Catia)
+        Assert.Equal(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), TALNORA.Module1.DocumentsFolder)
         Assert.Equal("--< No Selection >--", control.FileTitleBox.Text)
         Assert.True(control.ClientRectangle.Contains(control.Panel1.Bounds))
         Assert.True(control.ClientRectangle.Contains(control.StatusStrip1.Bounds))
@@ -51,8 +51,8 @@ Public Class CatiaTests
         Catia.OpenDocument = New Document()
         Assert.StartsWith("ksGhmWaPBSWtUV", Assert.Single(Drive(Sub() control.CreateButton.PerformClick())))
         Catia.OpenDocument = New DrawingDocument()
-        TALNORA.Module1.LM = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
-        Assert.Equal({"The library " & TALNORA.Module1.LM & " cannot be found."}, Drive(Sub() control.CreateButton.PerformClick()))
+        TALNORA.Module1.ScriptLibrary = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Assert.Equal({"The library " & TALNORA.Module1.ScriptLibrary & " cannot be found."}, Drive(Sub() control.CreateButton.PerformClick()))
         Assert.Empty(Catia.SystemService.Calls)
     End Sub
 

@@ -23,7 +23,7 @@ Public MustInherit Class HostedControl
 
     Protected ReadOnly Property Catia As CatiaStandIn.CatiaApplication
         Get
-            Return CType(TALNORA.Module1.DK, CatiaStandIn.CatiaApplication)
+            Return CType(TALNORA.Module1.Catia, CatiaStandIn.CatiaApplication)
         End Get
     End Property
 
