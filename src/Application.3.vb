@@ -42,28 +42,28 @@ Partial Public Class Application
                 ' Font list items carry a " (TrueType)" or " (OpenType)" suffix. For example,
                 ' "Arial" is shown as "Arial (TrueType)" when that item exists; otherwise the bare
                 ' name stays as typed text.
-                Dim xFontName As String = TextEditor.SelectionFont.Name
-                If FontNameBox.Text = xFontName & " (TrueType)" Or FontNameBox.Text = xFontName & " (OpenType)" Then
+                Dim fontName As String = TextEditor.SelectionFont.Name
+                If FontNameBox.Text = fontName & " (TrueType)" Or FontNameBox.Text = fontName & " (OpenType)" Then
                 Else
-                    FontNameBox.Text = xFontName
-                    If FontNameBox.Items.Contains(xFontName & " (TrueType)") Then
-                        FontNameBox.Text = xFontName & " (TrueType)"
-                    ElseIf FontNameBox.Items.Contains(xFontName & " (OpenType)") Then
-                        FontNameBox.Text = xFontName & " (OpenType)"
+                    FontNameBox.Text = fontName
+                    If FontNameBox.Items.Contains(fontName & " (TrueType)") Then
+                        FontNameBox.Text = fontName & " (TrueType)"
+                    ElseIf FontNameBox.Items.Contains(fontName & " (OpenType)") Then
+                        FontNameBox.Text = fontName & " (OpenType)"
                     End If
                 End If
                 If FontNameBox.Text = "" Then
-                    If FontNameBox.Items.Contains(xFontName & " (TrueType)") Then
-                        FontNameBox.Text = xFontName & " (TrueType)"
-                    ElseIf FontNameBox.Items.Contains(xFontName & " (OpenType)") Then
-                        FontNameBox.Text = xFontName & " (OpenType)"
+                    If FontNameBox.Items.Contains(fontName & " (TrueType)") Then
+                        FontNameBox.Text = fontName & " (TrueType)"
+                    ElseIf FontNameBox.Items.Contains(fontName & " (OpenType)") Then
+                        FontNameBox.Text = fontName & " (OpenType)"
                     End If
                 End If
 
-                If FontNameBox.Items.Contains(xFontName & " (TrueType)") Then
-                    FontNameBox.SelectedItem = xFontName & " (TrueType)"
-                ElseIf FontNameBox.Items.Contains(xFontName & " (OpenType)") Then
-                    FontNameBox.SelectedItem = xFontName & " (OpenType)"
+                If FontNameBox.Items.Contains(fontName & " (TrueType)") Then
+                    FontNameBox.SelectedItem = fontName & " (TrueType)"
+                ElseIf FontNameBox.Items.Contains(fontName & " (OpenType)") Then
+                    FontNameBox.SelectedItem = fontName & " (OpenType)"
                 End If
 
                 ' Size is written as its text form, so 10.5 appears as "10.5".
@@ -181,21 +181,19 @@ Partial Public Class Application
     ''' </summary>
     Private Sub ItalicButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ItalicButton.Click
         Try
-            Dim afnt As Font = Nothing
             If ItalicButton.Checked Then
                 If TextEditor.SelectionLength <> 0 Then
-                    Dim x As Integer = TextEditor.SelectionStart
-                    Dim y As Integer = TextEditor.SelectionLength
+                    Dim start As Integer = TextEditor.SelectionStart
+                    Dim length As Integer = TextEditor.SelectionLength
                     Dim i As Integer
-                    For i = x To x + y - 1
+                    For i = start To start + length - 1
                         TextEditor.SelectionStart = i
                         TextEditor.SelectionLength = 1
-                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Italic)
-                        TextEditor.SelectionFont = afnt
+                        TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Italic)
                     Next
 
-                    TextEditor.SelectionStart = x
-                    TextEditor.SelectionLength = y
+                    TextEditor.SelectionStart = start
+                    TextEditor.SelectionLength = length
                     TextEditor.Focus()
                 Else
                     ' With no selection, this sets the style for text typed next at the caret.
@@ -203,18 +201,17 @@ Partial Public Class Application
                 End If
             Else
                 If TextEditor.SelectionLength <> 0 Then
-                    Dim x As Integer = TextEditor.SelectionStart
-                    Dim y As Integer = TextEditor.SelectionLength
+                    Dim start As Integer = TextEditor.SelectionStart
+                    Dim length As Integer = TextEditor.SelectionLength
                     Dim i As Integer
-                    For i = x To x + y - 1
+                    For i = start To start + length - 1
                         TextEditor.SelectionStart = i
                         TextEditor.SelectionLength = 1
-                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Italic)
-                        TextEditor.SelectionFont = afnt
+                        TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Italic)
 
                     Next
-                    TextEditor.SelectionStart = x
-                    TextEditor.SelectionLength = y
+                    TextEditor.SelectionStart = start
+                    TextEditor.SelectionLength = length
                     TextEditor.Focus()
                 Else
                     TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Italic)
@@ -231,38 +228,35 @@ Partial Public Class Application
     ''' </summary>
     Private Sub BoldButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BoldButton.Click
         Try
-            Dim afnt As Font = Nothing
             If BoldButton.Checked Then
                 If TextEditor.SelectionLength <> 0 Then
-                    Dim x As Integer = TextEditor.SelectionStart
-                    Dim y As Integer = TextEditor.SelectionLength
+                    Dim start As Integer = TextEditor.SelectionStart
+                    Dim length As Integer = TextEditor.SelectionLength
                     Dim i As Integer
-                    For i = x To x + y - 1
+                    For i = start To start + length - 1
                         TextEditor.SelectionStart = i
                         TextEditor.SelectionLength = 1
-                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Bold)
-                        TextEditor.SelectionFont = afnt
+                        TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Bold)
                     Next
-                    TextEditor.SelectionStart = x
-                    TextEditor.SelectionLength = y
+                    TextEditor.SelectionStart = start
+                    TextEditor.SelectionLength = length
                     TextEditor.Focus()
                 Else
                     TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Bold)
                 End If
             Else
                 If TextEditor.SelectionLength <> 0 Then
-                    Dim x As Integer = TextEditor.SelectionStart
-                    Dim y As Integer = TextEditor.SelectionLength
+                    Dim start As Integer = TextEditor.SelectionStart
+                    Dim length As Integer = TextEditor.SelectionLength
                     Dim i As Integer
-                    For i = x To x + y - 1
+                    For i = start To start + length - 1
                         TextEditor.SelectionStart = i
                         TextEditor.SelectionLength = 1
-                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Bold)
-                        TextEditor.SelectionFont = afnt
+                        TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Bold)
                     Next
 
-                    TextEditor.SelectionStart = x
-                    TextEditor.SelectionLength = y
+                    TextEditor.SelectionStart = start
+                    TextEditor.SelectionLength = length
                     TextEditor.Focus()
                 Else
                     TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Bold)
@@ -279,38 +273,35 @@ Partial Public Class Application
     ''' </summary>
     Private Sub UnderlineButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UnderlineButton.Click
         Try
-            Dim afnt As Font = Nothing
             If UnderlineButton.Checked Then
                 If TextEditor.SelectionLength <> 0 Then
-                    Dim x As Integer = TextEditor.SelectionStart
-                    Dim y As Integer = TextEditor.SelectionLength
+                    Dim start As Integer = TextEditor.SelectionStart
+                    Dim length As Integer = TextEditor.SelectionLength
                     Dim i As Integer
-                    For i = x To x + y - 1
+                    For i = start To start + length - 1
                         TextEditor.SelectionStart = i
                         TextEditor.SelectionLength = 1
-                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Underline)
-                        TextEditor.SelectionFont = afnt
+                        TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Underline)
                     Next
-                    TextEditor.SelectionStart = x
-                    TextEditor.SelectionLength = y
+                    TextEditor.SelectionStart = start
+                    TextEditor.SelectionLength = length
                     TextEditor.Focus()
                 Else
                     TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style Or FontStyle.Underline)
                 End If
             Else
                 If TextEditor.SelectionLength <> 0 Then
-                    Dim x As Integer = TextEditor.SelectionStart
-                    Dim y As Integer = TextEditor.SelectionLength
+                    Dim start As Integer = TextEditor.SelectionStart
+                    Dim length As Integer = TextEditor.SelectionLength
                     Dim i As Integer
 
-                    For i = x To x + y - 1
+                    For i = start To start + length - 1
                         TextEditor.SelectionStart = i
                         TextEditor.SelectionLength = 1
-                        afnt = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Underline)
-                        TextEditor.SelectionFont = afnt
+                        TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Underline)
                     Next
-                    TextEditor.SelectionStart = x
-                    TextEditor.SelectionLength = y
+                    TextEditor.SelectionStart = start
+                    TextEditor.SelectionLength = length
                     TextEditor.Focus()
                 Else
                     TextEditor.SelectionFont = New Font(TextEditor.SelectionFont, TextEditor.SelectionFont.Style And Not FontStyle.Underline)
@@ -341,10 +332,9 @@ Partial Public Class Application
         OpenFile()
         If CurrentFile Is "" Then
         Else
-            Dim StrKind As String = ""
-            StrKind = Path.GetFileNameWithoutExtension(CurrentFile)
+            Dim title As String = Path.GetFileNameWithoutExtension(CurrentFile)
             If Not FileNameList.Items.Contains(CurrentFile) Then
-                FileTitleBox.Items.Add(StrKind)
+                FileTitleBox.Items.Add(title)
                 FileNameList.Items.Add(CurrentFile)
                 FileTitleBox.SelectedIndex = FileTitleBox.Items.Count - 1
             Else
@@ -360,22 +350,21 @@ Partial Public Class Application
         Try
 
 
-            Dim eFile As String = ChooseFileToOpen()
-            If Not Object.Equals(eFile, "") Then
+            Dim fileName As String = ChooseFileToOpen()
+            If Not Object.Equals(fileName, "") Then
 
                 Try
                     ' Setting Rtf throws when the file is not valid RTF, so the same bytes are
                     ' then loaded as plain text. Encoding.Default is the system ANSI code page.
-                    TextEditor.Rtf = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
+                    TextEditor.Rtf = System.IO.File.ReadAllText(fileName, System.Text.Encoding.Default)
                 Catch ex As Exception
-                    TextEditor.Text = System.IO.File.ReadAllText(eFile, System.Text.Encoding.Default)
+                    TextEditor.Text = System.IO.File.ReadAllText(fileName, System.Text.Encoding.Default)
                 End Try
-                CurrentFile = eFile
+                CurrentFile = fileName
             Else
                 ' An empty CurrentFile signals a cancelled dialog to OpenButton_Click.
                 CurrentFile = ""
             End If
-            eFile = Nothing
         Catch ex As Exception
             ' A file that cannot be read is not registered, as after a cancelled dialog.
             CurrentFile = ""
@@ -384,14 +373,14 @@ Partial Public Class Application
     End Sub
 
     Private Function ChooseFileToOpen() As String
-        Using loadOpen As New System.Windows.Forms.OpenFileDialog()
-            loadOpen.Multiselect = False
-            loadOpen.InitialDirectory = Module1.DocumentsFolder
-            loadOpen.ShowReadOnly = False
-            loadOpen.ReadOnlyChecked = False
-            loadOpen.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
-            If loadOpen.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                Return loadOpen.FileName
+        Using dialog As New OpenFileDialog()
+            dialog.Multiselect = False
+            dialog.InitialDirectory = Module1.DocumentsFolder
+            dialog.ShowReadOnly = False
+            dialog.ReadOnlyChecked = False
+            dialog.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
+            If dialog.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                Return dialog.FileName
             Else
                 Return ""
             End If
@@ -416,18 +405,18 @@ Partial Public Class Application
     ''' text gives "Untitled".
     ''' </summary>
     Private Sub SaveButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SaveButton.Click
-        Dim LN As Integer = TextEditor.Text.Length
-        Dim StrKind As String = ""
-        If LN > 0 Then
-            If LN > 19 Then
-                StrKind = Mid(TextEditor.Text, 1, 20)
+        Dim textLength As Integer = TextEditor.Text.Length
+        Dim suggestedName As String = ""
+        If textLength > 0 Then
+            If textLength > 19 Then
+                suggestedName = Mid(TextEditor.Text, 1, 20)
             Else
-                StrKind = TextEditor.Text
+                suggestedName = TextEditor.Text
             End If
         End If
-        If StrKind = "" Then StrKind = "Untitled"
+        If suggestedName = "" Then suggestedName = "Untitled"
 
-        SaveFileDialog1.FileName = StrKind
+        SaveFileDialog1.FileName = suggestedName
         SaveFileDialog1.Filter = "TextFile (*.rtf;*.txt)|*.rtf;*.txt|All Files (*.*)|*.*"
         SaveFileDialog1.InitialDirectory = Module1.DocumentsFolder
         Try
@@ -444,10 +433,9 @@ Partial Public Class Application
                 If CurrentFile Is "" Then
                 Else
 
-                    Dim StrKind1 As String = ""
-                    StrKind1 = Path.GetFileNameWithoutExtension(CurrentFile)
+                    Dim title As String = Path.GetFileNameWithoutExtension(CurrentFile)
                     If Not FileNameList.Items.Contains(CurrentFile) Then
-                        FileTitleBox.Items.Add(StrKind1)
+                        FileTitleBox.Items.Add(title)
                         FileNameList.Items.Add(CurrentFile)
                         FileTitleBox.SelectedIndex = FileTitleBox.Items.Count - 1
                     Else
@@ -473,56 +461,55 @@ Partial Public Class Application
         If MessageBox.Show("Do you want to delete """ & FileTitleBox.Text & """ from disk ?", "Delete File", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.No Then
             Exit Sub
         End If
-        Dim deLine As String = ""
+        Dim filePath As String = ""
         ' The FileTitleBox index is used directly in FileNameList, which relies on the two lists
         ' staying aligned.
-        deLine = FileNameList.Items(FileTitleBox.SelectedIndex)
+        filePath = FileNameList.Items(FileTitleBox.SelectedIndex)
         Try
             ' Both list entries are removed only after the delete succeeds, and at the same index,
             ' which keeps the lists aligned.
-            System.IO.File.Delete(deLine)
+            System.IO.File.Delete(filePath)
             Dim i As Integer = FileTitleBox.SelectedIndex
             FileTitleBox.Items.RemoveAt(i)
             FileNameList.Items.RemoveAt(i)
-        Catch exo As Exception
-            MessageBox.Show(exo.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        Catch ex As Exception
+            MessageBox.Show(ex.ToString, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
 
-    Private Sub InsertSymbolText(ByVal TU As String)
+    Private Sub InsertSymbolText(ByVal charCode As String)
         ' Any failing step is skipped and the next one still runs.
         On Error Resume Next
 
         Dim startLoc As Integer = TextEditor.SelectionStart
-        Dim SlectFont As Font
-        Dim SymFont As Font
-        Dim LeF As Integer = TextEditor.Text.Length
-        SlectFont = TextEditor.SelectionFont
-        SymFont = New Font(LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor"), SlectFont.Size, SlectFont.Style)
+        Dim selectionFont As Font
+        Dim symbolFont As Font
+        selectionFont = TextEditor.SelectionFont
+        symbolFont = New Font(LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor"), selectionFont.Size, selectionFont.Style)
 
-        TextEditor3.Font = SymFont
+        TextEditor3.Font = symbolFont
         ' RTF \fs takes half-points, so a 12 pt selection gives 24.
-        Dim sz As Short = Convert.ToInt16(SlectFont.Size * 2)
-        Dim xrtf As String
+        Dim halfPoints As Short = Convert.ToInt16(selectionFont.Size * 2)
+        Dim rtf As String
 
-        xrtf = LF("o9MiX36PlEOMrp6Ki/bDay+FQC+8Uv4A+jq28DWkWF5f+SgsRL58F45qQ9RJLpIaUXA9DGdfO4XAit/BxKq83C4pcSzKEUb9q9JT/Ire3pDv6N1RjrunqogalKHMlb0d9csWLF9ZIe6PwEptz24Ebg/KdUxiIA/SxygrEeir6Oc=", "MelveNor") & sz & "\u" & TU & "?\par}"
+        rtf = LF("o9MiX36PlEOMrp6Ki/bDay+FQC+8Uv4A+jq28DWkWF5f+SgsRL58F45qQ9RJLpIaUXA9DGdfO4XAit/BxKq83C4pcSzKEUb9q9JT/Ire3pDv6N1RjrunqogalKHMlb0d9csWLF9ZIe6PwEptz24Ebg/KdUxiIA/SxygrEeir6Oc=", "MelveNor") & halfPoints & "\u" & charCode & "?\par}"
 
         ' The symbol is built as RTF in TextEditor3, and only its plain Text is copied into
         ' TextEditor.
-        TextEditor3.Rtf = xrtf
+        TextEditor3.Rtf = rtf
 
-        TextEditor.SelectionFont = SymFont
+        TextEditor.SelectionFont = symbolFont
         TextEditor.SelectedText = TextEditor3.Text
         TextEditor.SelectionStart = startLoc
         ' Reapplies the symbol font to the one inserted character at startLoc.
         TextEditor.SelectionLength = 1
-        TextEditor.SelectionFont = SymFont
+        TextEditor.SelectionFont = symbolFont
         TextEditor.SelectionStart = startLoc + 1
         TextEditor.SelectionLength = 0
         ' Leaves the caret after the symbol with the previous font, so typing continues in the
         ' font the user had.
-        TextEditor.SelectionFont = SlectFont
+        TextEditor.SelectionFont = selectionFont
         TextEditor.Focus()
     End Sub
 
@@ -611,24 +598,24 @@ Partial Public Class Application
     ''' Flags are returned as the strings "1" and "0".
     ''' </summary>
     Public Function DP() As FontProperty
-        Dim xProp As New FontProperty
+        Dim entry As New FontProperty
         If Module1.SymbolCodes.Contains(CodeOf(TextEditor.SelectedText)) Then
-            xProp.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor")
+            entry.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor")
         Else
-            xProp.BM = TextEditor.SelectionFont.Name
-            If xProp.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor") Then
-                xProp.BM = LF("c1vLvFyFPyvJjBZyKKVYBQ==", "MelveNor")
+            entry.BM = TextEditor.SelectionFont.Name
+            If entry.BM = LF("qmRX9NuUfnWeV2QAfawL3OW7334/xnL6fm8mF78Xtek=", "MelveNor") Then
+                entry.BM = LF("c1vLvFyFPyvJjBZyKKVYBQ==", "MelveNor")
             End If
         End If
         ' CShort rounds half to even, so 10.5 becomes 10 and 11.5 becomes 12.
-        xProp.RF = CShort(TextEditor.SelectionFont.Size)
-        xProp.XC = "0"
-        xProp.FV = "0"
-        xProp.UP = "0"
-        If TextEditor.SelectionFont.Bold Then xProp.XC = "1"
-        If TextEditor.SelectionFont.Italic Then xProp.FV = "1"
-        If TextEditor.SelectionFont.Underline Then xProp.UP = "1"
-        Return xProp
+        entry.RF = CShort(TextEditor.SelectionFont.Size)
+        entry.XC = "0"
+        entry.FV = "0"
+        entry.UP = "0"
+        If TextEditor.SelectionFont.Bold Then entry.XC = "1"
+        If TextEditor.SelectionFont.Italic Then entry.FV = "1"
+        If TextEditor.SelectionFont.Underline Then entry.UP = "1"
+        Return entry
     End Function
 
     ''' <summary>
@@ -636,18 +623,18 @@ Partial Public Class Application
     ''' missing member throws then, not at compile time.
     ''' </summary>
     Public Function KS(ByVal TXT As Object, ByVal i As Object) As FontProperty
-        Dim xProp As New FontProperty
-        xProp.BM = FamilyName(TXT.GetFontName(i, 1))
+        Dim entry As New FontProperty
+        entry.BM = FamilyName(TXT.GetFontName(i, 1))
         ' The reported size is multiplied by 4. For example, 2.5 gives 10.
-        xProp.RF = TXT.GetFontSize(i, 1) * 4
-        xProp.XC = "0"
-        xProp.FV = "0"
-        xProp.UP = "0"
+        entry.RF = TXT.GetFontSize(i, 1) * 4
+        entry.XC = "0"
+        entry.FV = "0"
+        entry.UP = "0"
         ' Parameter 0 maps to bold, 1 to italic and 2 to underline.
-        If TXT.GetParameterOnsubString(0, i, 1) = 1 Then xProp.XC = "1"
-        If TXT.GetParameterOnsubString(1, i, 1) = 1 Then xProp.FV = "1"
-        If TXT.GetParameterOnsubString(2, i, 1) = 1 Then xProp.UP = "1"
-        Return xProp
+        If TXT.GetParameterOnsubString(0, i, 1) = 1 Then entry.XC = "1"
+        If TXT.GetParameterOnsubString(1, i, 1) = 1 Then entry.FV = "1"
+        If TXT.GetParameterOnsubString(2, i, 1) = 1 Then entry.UP = "1"
+        Return entry
     End Function
 
 End Class

@@ -16,14 +16,14 @@ Partial Public Class Application
         ' Under On Error Resume Next nothing throws. Err is cleared first so the check below
         ' reflects only the ActiveDocument access; a later failure skips the script and is shown.
         Err.Clear()
-        Dim DYDoc As Object = Catia.ActiveDocument
+        Dim document As Object = Catia.ActiveDocument
 
         If Err.Number <> 0 Then
             MessageBox.Show(LF("0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
 
-        Dim SH = DYDoc.Sheets.ActiveSheet
+        Dim sheet = document.Sheets.ActiveSheet
         ' Err was 0 after the previous check, so a nonzero value here comes from the ActiveSheet
         ' access.
         If Err.Number <> 0 Then
@@ -32,249 +32,245 @@ Partial Public Class Application
             Exit Sub
         End If
 
-        Dim DAT = ""
-        Dim HRF = ""
-        Dim SM
-        Dim U1Store = ""
-        Dim BIS = ""
-        Dim UnShaped = ""
-        Dim Shaped = ""
-        Dim GHRF1 = ""
-        Dim PHRF1 = ""
+        Dim character = ""
+        Dim code
+        Dim pendingRun = ""
+        Dim before = ""
+        Dim beforeCode = ""
+        Dim output = ""
 
-        Dim GHRF As Short = 0
-        Dim PER As Short = 0
-        Dim NXT As Short = 0
-        Dim LTR As Short
+        Dim dualJoining As Short = 0
+        Dim previousJoins As Short = 0
+        Dim nextJoins As Short = 0
+        Dim lineLength As Short
 
-        Dim FPSFR(0) As FontProperty
-        Dim FPSFS(0) As FontProperty
+        Dim fonts(0) As FontProperty
+        Dim runFonts(0) As FontProperty
 
         Dim i As Short
-        Dim HC As Short = 0
+        Dim lineStart As Short = 0
 
-        Dim asArray() As String = TextEditor.Lines()
-        For Each n As String In asArray
-            DAT = n
+        Dim lines() As String = TextEditor.Lines()
+        For Each line As String In lines
+            lineLength = line.Length
 
-            LTR = n.Length
-
-            ' Walks each line from its last character to its first, so PHRF1 is built in reverse
-            ' logical order. HC is the offset of the line's first character in TextEditor's text.
-            For LTR1 As Short = HC + LTR - 1 To HC Step -1
+            ' Walks each line from its last character to its first, so output is built in reverse
+            ' logical order. lineStart is the offset of the line's first character in TextEditor's
+            ' text.
+            For index As Short = lineStart + lineLength - 1 To lineStart Step -1
                 ' Each character is selected before DP() is called, so every font entry added to
-                ' FPSFR or FPSFS belongs to the character selected at that moment.
-                TextEditor.SelectionStart = LTR1
+                ' fonts or runFonts belongs to the character selected at that moment.
+                TextEditor.SelectionStart = index
                 TextEditor.SelectionLength = 1
-                HRF = TextEditor.SelectedText
-                SM = CodeOf(HRF)
+                character = TextEditor.SelectedText
+                code = CodeOf(character)
 
-                If Not LetterCodes.Contains(SM) Then
+                If Not LetterCodes.Contains(code) Then
 
-                    If SM = "0020" Then
+                    If code = "0020" Then
 
-                        If U1Store = "" Then
-                            PHRF1 = PHRF1 & HRF
+                        If pendingRun = "" Then
+                            output = output & character
 
-                            ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                            FPSFR(UBound(FPSFR)) = DP()
+                            ReDim Preserve fonts(UBound(fonts) + 1)
+                            fonts(UBound(fonts)) = DP()
                         Else
 
-                            ' Mid is 1-based, so Mid(n, LTR1 - HC, 1) is the character just before
-                            ' LTR1 in logical order. The check keeps that position inside the
-                            ' line.
-                            If LTR1 > HC Then
-                                BIS = Mid(n, LTR1 - HC, 1)
-                                UnShaped = CodeOf(BIS)
+                            ' Mid is 1-based, so Mid(line, index - lineStart, 1) is the character
+                            ' just before index in logical order. The check keeps that position
+                            ' inside the line.
+                            If index > lineStart Then
+                                before = Mid(line, index - lineStart, 1)
+                                beforeCode = CodeOf(before)
 
                                 ' A space next to a joining letter ends the buffered run. A space
                                 ' inside a run stays with it.
-                                If LetterCodes.Contains(UnShaped) = True Then
+                                If LetterCodes.Contains(beforeCode) = True Then
                                     ' bis hroof düroost gharar nadarand aser bein eeno bez ba fasele bashand bayad be ham nadanand
 
-                                    PHRF1 = PHRF1 & U1Store & HRF
-                                    U1Store = ""
+                                    output = output & pendingRun & character
+                                    pendingRun = ""
 
                                     'تاحدودی باید چاک زده شود تا این ایتم نخست که ضحیم بوده ازجایش حرکت کند
-                                    Array.Reverse(FPSFS, 1, UBound(FPSFS))
-                                    For idx As Integer = 1 To UBound(FPSFS)
-                                        ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                                        FPSFR(UBound(FPSFR)) = FPSFS(idx)
+                                    Array.Reverse(runFonts, 1, UBound(runFonts))
+                                    For idx As Integer = 1 To UBound(runFonts)
+                                        ReDim Preserve fonts(UBound(fonts) + 1)
+                                        fonts(UBound(fonts)) = runFonts(idx)
                                     Next
-                                    ReDim FPSFS(0)
+                                    ReDim runFonts(0)
 
-                                    ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                                    FPSFR(UBound(FPSFR)) = DP()
+                                    ReDim Preserve fonts(UBound(fonts) + 1)
+                                    fonts(UBound(fonts)) = DP()
                                 Else
                                     ' Runs of characters outside LetterCodes are buffered by
                                     ' prepending, which keeps them in logical left-to-right order
                                     ' inside the reversed output. Scanning "12" backwards gives "2",
                                     ' then "12".
-                                    U1Store = HRF & U1Store
+                                    pendingRun = character & pendingRun
 
-                                    ReDim Preserve FPSFS(UBound(FPSFS) + 1)
-                                    FPSFS(UBound(FPSFS)) = DP()
+                                    ReDim Preserve runFonts(UBound(runFonts) + 1)
+                                    runFonts(UBound(runFonts)) = DP()
                                 End If
                             Else
-                                U1Store = HRF & U1Store
+                                pendingRun = character & pendingRun
 
-                                ReDim Preserve FPSFS(UBound(FPSFS) + 1)
-                                FPSFS(UBound(FPSFS)) = DP()
+                                ReDim Preserve runFonts(UBound(runFonts) + 1)
+                                runFonts(UBound(runFonts)) = DP()
                             End If
 
                         End If
 
                     Else
-                        U1Store = HRF & U1Store
+                        pendingRun = character & pendingRun
 
-                        ReDim Preserve FPSFS(UBound(FPSFS) + 1)
-                        FPSFS(UBound(FPSFS)) = DP()
+                        ReDim Preserve runFonts(UBound(runFonts) + 1)
+                        runFonts(UBound(runFonts)) = DP()
                     End If
 
                 Else
 
-                    If Not FixedFormCodes.Contains(SM) Then
+                    If Not FixedFormCodes.Contains(code) Then
                         ' With DualJoining = 0 only Isolated (no joining previous) or Final (joining
-                        ' previous) is used. With DualJoining = 1, PER and NXT pick Isolated
-                        ' (neither), Final (previous only), Initial (next only) or Medial (both).
-                        ' LetterForms is read at SM's index in LetterCodes, so both tables must keep
-                        ' the same order.
-                        Select Case LTR1
-                            Case HC
+                        ' previous) is used. With DualJoining = 1, previousJoins and nextJoins pick
+                        ' Isolated (neither), Final (previous only), Initial (next only) or Medial
+                        ' (both). LetterForms is read at code's index in LetterCodes, so both tables
+                        ' must keep the same order.
+                        Select Case index
+                            Case lineStart
                                 ' A one-character line matches this first Case and keeps its
                                 ' unshaped character.
-                                If LTR > 1 Then
-                                    PER = 0
-                                    NXT = JoinsNeighbour(DAT, LTR1 - HC + 1, "Next")
+                                If lineLength > 1 Then
+                                    previousJoins = 0
+                                    nextJoins = JoinsNeighbour(line, index - lineStart + 1, "Next")
 
                                     ' Conditions for code to check is it Zi or Yku.
-                                    GHRF = LetterForms(Array.IndexOf(LetterCodes, SM)).DualJoining
+                                    dualJoining = LetterForms(Array.IndexOf(LetterCodes, code)).DualJoining
                                     '=============================================
-                                    If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
+                                    If dualJoining = 0 Then character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Isolated)
 
-                                    If GHRF = 1 Then
-                                        If NXT = 1 Then
-                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Initial)
+                                    If dualJoining = 1 Then
+                                        If nextJoins = 1 Then
+                                            character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Initial)
                                         Else
-                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
+                                            character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Isolated)
                                         End If
                                     End If
                                 End If
 
-                            ' The last character has no next neighbour, so NXT is forced to 0.
-                            Case HC + LTR - 1
-                                If LTR > 1 Then
-                                    PER = JoinsNeighbour(DAT, LTR1 - HC + 1, "Perv")
-                                    NXT = 0
-                                    GHRF = LetterForms(Array.IndexOf(LetterCodes, SM)).DualJoining
+                            ' The last character has no next neighbour, so nextJoins is forced to 0.
+                            Case lineStart + lineLength - 1
+                                If lineLength > 1 Then
+                                    previousJoins = JoinsNeighbour(line, index - lineStart + 1, "Perv")
+                                    nextJoins = 0
+                                    dualJoining = LetterForms(Array.IndexOf(LetterCodes, code)).DualJoining
 
-                                    If PER = 0 Then
-                                        If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
+                                    If previousJoins = 0 Then
+                                        If dualJoining = 0 Then character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Isolated)
 
-                                        If GHRF = 1 Then
-                                            If NXT = 1 Then
-                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Initial)
+                                        If dualJoining = 1 Then
+                                            If nextJoins = 1 Then
+                                                character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Initial)
                                             Else
-                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
+                                                character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Isolated)
                                             End If
                                         End If
                                     End If
 
-                                    If PER = 1 Then
-                                        If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
-                                        If GHRF = 1 Then
-                                            If NXT = 1 Then
-                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Medial)
+                                    If previousJoins = 1 Then
+                                        If dualJoining = 0 Then character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Final)
+                                        If dualJoining = 1 Then
+                                            If nextJoins = 1 Then
+                                                character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Medial)
                                             Else
-                                                HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
+                                                character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Final)
                                             End If
                                         End If
                                     End If
                                 End If
 
                             Case Else
-                                PER = JoinsNeighbour(DAT, LTR1 - HC + 1, "Perv")
-                                NXT = JoinsNeighbour(DAT, LTR1 - HC + 1, "Next")
+                                previousJoins = JoinsNeighbour(line, index - lineStart + 1, "Perv")
+                                nextJoins = JoinsNeighbour(line, index - lineStart + 1, "Next")
                                 ' Conditions for code to check is it Zi or Yku.
-                                GHRF = LetterForms(Array.IndexOf(LetterCodes, SM)).DualJoining
-                                If PER = 0 Then
-                                    If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
+                                dualJoining = LetterForms(Array.IndexOf(LetterCodes, code)).DualJoining
+                                If previousJoins = 0 Then
+                                    If dualJoining = 0 Then character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Isolated)
 
-                                    If GHRF = 1 Then
-                                        If NXT = 1 Then
-                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Initial)
+                                    If dualJoining = 1 Then
+                                        If nextJoins = 1 Then
+                                            character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Initial)
                                         Else
-                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Isolated)
+                                            character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Isolated)
                                         End If
                                     End If
                                 End If
 
-                                If PER = 1 Then
-                                    If GHRF = 0 Then HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
+                                If previousJoins = 1 Then
+                                    If dualJoining = 0 Then character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Final)
 
-                                    If GHRF = 1 Then
-                                        If NXT = 1 Then
-                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Medial)
+                                    If dualJoining = 1 Then
+                                        If nextJoins = 1 Then
+                                            character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Medial)
                                         Else
-                                            HRF = CharOf(LetterForms(Array.IndexOf(LetterCodes, SM)).Final)
+                                            character = CharOf(LetterForms(Array.IndexOf(LetterCodes, code)).Final)
                                         End If
                                     End If
                                 End If
                         End Select
 
                     Else
-                        If SM = "064B" Or SM = "064C" Or SM = "064D" Or
-                      SM = "064E" Or SM = "064F" Or SM = "0650" Or
-                      SM = "E823" Or SM = "E824" Or SM = "E827" Or
-                        SM = "E820" Or SM = "E821" Or SM = "E826" Then
+                        If code = "064B" Or code = "064C" Or code = "064D" Or
+                      code = "064E" Or code = "064F" Or code = "0650" Or
+                      code = "E823" Or code = "E824" Or code = "E827" Or
+                        code = "E820" Or code = "E821" Or code = "E826" Then
 
-                            If LTR1 > HC Then
+                            If index > lineStart Then
 
-                                BIS = Mid(n, LTR1 - HC, 1)
-                                UnShaped = CodeOf(BIS)
+                                before = Mid(line, index - lineStart, 1)
+                                beforeCode = CodeOf(before)
 
                                 ' A mark directly after shadda (0651) becomes one combined glyph.
-                                ' LTR1 is lowered so the next step skips the shadda already used.
-                                If UnShaped = "0651" Then
+                                ' index is lowered so the next step skips the shadda already used.
+                                If beforeCode = "0651" Then
 
-                                    Select Case SM
+                                    Select Case code
                                         Case "064B" 'فتحتین
-                                            HRF = CharOf("E818")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E818")
+                                            index = index - 1
                                         Case "064C" 'ضمتین
-                                            HRF = CharOf("FC5E")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("FC5E")
+                                            index = index - 1
                                         Case "064D" 'کسرتین
-                                            HRF = CharOf("FC5F")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("FC5F")
+                                            index = index - 1
                                         Case "064E" 'فتحه
-                                            HRF = CharOf("FC60")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("FC60")
+                                            index = index - 1
                                         Case "064F" 'ضمه
-                                            HRF = CharOf("FC61")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("FC61")
+                                            index = index - 1
                                         Case "0650" 'کسره
-                                            HRF = CharOf("FC62")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("FC62")
+                                            index = index - 1
 
                                         Case "E823" 'فتحتین بلند
-                                            HRF = CharOf("E82A")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E82A")
+                                            index = index - 1
                                         Case "E824" 'ضمتین بلند 
-                                            HRF = CharOf("E82B")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E82B")
+                                            index = index - 1
                                         Case "E827" 'کسرتین بلند 
-                                            HRF = CharOf("E82D")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E82D")
+                                            index = index - 1
                                         Case "E820" 'فتحه بلند
-                                            HRF = CharOf("E828")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E828")
+                                            index = index - 1
                                         Case "E821" 'ضمه بلند
-                                            HRF = CharOf("E829")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E829")
+                                            index = index - 1
                                         Case "E826" 'کسره بلند
-                                            HRF = CharOf("E82C")
-                                            LTR1 = LTR1 - 1
+                                            character = CharOf("E82C")
+                                            index = index - 1
                                     End Select
 
                                 End If
@@ -284,47 +280,47 @@ Partial Public Class Application
                     End If
 
                     'Lam Aleft Checker
-                    SM = CodeOf(HRF)
+                    code = CodeOf(character)
 
                     ' Lam followed by one of these alef final forms becomes a single lam-alef glyph.
                     ' JoinsNeighbour at the lam's position picks the isolated or final ligature, and
-                    ' LTR1 is lowered to skip the lam.
-                    If SM = "FE82" Or SM = "FE84" Or SM = "FE88" Or SM = "FE8E" Then
-                        If LTR1 > HC Then
+                    ' index is lowered to skip the lam.
+                    If code = "FE82" Or code = "FE84" Or code = "FE88" Or code = "FE8E" Then
+                        If index > lineStart Then
 
-                            BIS = Mid(n, LTR1 - HC, 1)
-                            UnShaped = CodeOf(BIS)
+                            before = Mid(line, index - lineStart, 1)
+                            beforeCode = CodeOf(before)
 
-                            If UnShaped = "0644" Or UnShaped = "FEDD" Then
-                                Select Case SM
+                            If beforeCode = "0644" Or beforeCode = "FEDD" Then
+                                Select Case code
                                     Case "FE82"
-                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = CharOf("FEF5")
+                                        If JoinsNeighbour(line, index - lineStart, "Perv") = 0 Then
+                                            character = CharOf("FEF5")
                                         Else
-                                            HRF = CharOf("FEF6")
+                                            character = CharOf("FEF6")
                                         End If
-                                        LTR1 = LTR1 - 1
+                                        index = index - 1
                                     Case "FE84"
-                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = CharOf("FEF7")
+                                        If JoinsNeighbour(line, index - lineStart, "Perv") = 0 Then
+                                            character = CharOf("FEF7")
                                         Else
-                                            HRF = CharOf("FEF8")
+                                            character = CharOf("FEF8")
                                         End If
-                                        LTR1 = LTR1 - 1
+                                        index = index - 1
                                     Case "FE88"
-                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = CharOf("FEF9")
+                                        If JoinsNeighbour(line, index - lineStart, "Perv") = 0 Then
+                                            character = CharOf("FEF9")
                                         Else
-                                            HRF = CharOf("FEFA")
+                                            character = CharOf("FEFA")
                                         End If
-                                        LTR1 = LTR1 - 1
+                                        index = index - 1
                                     Case "FE8E"
-                                        If JoinsNeighbour(DAT, LTR1 - HC, "Perv") = 0 Then
-                                            HRF = CharOf("FEFB")
+                                        If JoinsNeighbour(line, index - lineStart, "Perv") = 0 Then
+                                            character = CharOf("FEFB")
                                         Else
-                                            HRF = CharOf("FEFC")
+                                            character = CharOf("FEFC")
                                         End If
-                                        LTR1 = LTR1 - 1
+                                        index = index - 1
 
                                 End Select
                             End If
@@ -332,25 +328,25 @@ Partial Public Class Application
                         End If
                     End If
 
-                    SM = CodeOf(HRF)
+                    code = CodeOf(character)
                     ' Final heh after two lams becomes FDF2 only when the farther lam has no
-                    ' joining predecessor. LTR1 drops by 2 to skip both lams, and the LTR1 - 1 >
-                    ' HC test keeps the second lookback inside the line.
-                    If SM = "FEEA" Then
-                        If LTR1 > HC Then
+                    ' joining predecessor. index drops by 2 to skip both lams, and the index - 1 >
+                    ' lineStart test keeps the second lookback inside the line.
+                    If code = "FEEA" Then
+                        If index > lineStart Then
 
-                            BIS = Mid(n, LTR1 - HC, 1)
-                            UnShaped = CodeOf(BIS)
+                            before = Mid(line, index - lineStart, 1)
+                            beforeCode = CodeOf(before)
 
-                            If UnShaped = "0644" Or UnShaped = "FEDD" Then
-                                If LTR1 - 1 > HC Then
-                                    BIS = Mid(n, LTR1 - HC - 1, 1)
-                                    UnShaped = CodeOf(BIS)
+                            If beforeCode = "0644" Or beforeCode = "FEDD" Then
+                                If index - 1 > lineStart Then
+                                    before = Mid(line, index - lineStart - 1, 1)
+                                    beforeCode = CodeOf(before)
 
-                                    If UnShaped = "0644" Or UnShaped = "FEDD" Then
-                                        If JoinsNeighbour(DAT, LTR1 - HC - 1, "Perv") = 0 Then
-                                            HRF = CharOf("FDF2")
-                                            LTR1 = LTR1 - 2
+                                    If beforeCode = "0644" Or beforeCode = "FEDD" Then
+                                        If JoinsNeighbour(line, index - lineStart - 1, "Perv") = 0 Then
+                                            character = CharOf("FDF2")
+                                            index = index - 2
                                         End If
                                     End If
                                 End If
@@ -361,25 +357,25 @@ Partial Public Class Application
 
                     ' Flushes any buffered run before the shaped character, because in reverse
                     ' order those buffered characters come later in the line.
-                    If U1Store = "" Then
-                        PHRF1 = PHRF1 & HRF
+                    If pendingRun = "" Then
+                        output = output & character
 
-                        ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                        FPSFR(UBound(FPSFR)) = DP()
+                        ReDim Preserve fonts(UBound(fonts) + 1)
+                        fonts(UBound(fonts)) = DP()
                     Else
-                        PHRF1 = PHRF1 & U1Store & HRF
-                        U1Store = ""
+                        output = output & pendingRun & character
+                        pendingRun = ""
 
                         'تاحدودی باید چاک زده شود تا این ایتم نخست که ضحیم بوده ازجایش حرکت کند
-                        Array.Reverse(FPSFS, 1, UBound(FPSFS))
-                        For idx As Integer = 1 To UBound(FPSFS)
-                            ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                            FPSFR(UBound(FPSFR)) = FPSFS(idx)
+                        Array.Reverse(runFonts, 1, UBound(runFonts))
+                        For idx As Integer = 1 To UBound(runFonts)
+                            ReDim Preserve fonts(UBound(fonts) + 1)
+                            fonts(UBound(fonts)) = runFonts(idx)
                         Next
-                        ReDim FPSFS(0)
+                        ReDim runFonts(0)
 
-                        ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                        FPSFR(UBound(FPSFR)) = DP()
+                        ReDim Preserve fonts(UBound(fonts) + 1)
+                        fonts(UBound(fonts)) = DP()
                     End If
 
                 End If
@@ -388,61 +384,61 @@ Partial Public Class Application
 
             ' Characters still buffered when the line's first character is reached are flushed
             ' before the line break.
-            If U1Store <> "" Then
+            If pendingRun <> "" Then
 
-                PHRF1 = PHRF1 & U1Store
-                U1Store = ""
+                output = output & pendingRun
+                pendingRun = ""
 
 
-                Array.Reverse(FPSFS, 1, UBound(FPSFS))
-                For idx As Integer = 1 To UBound(FPSFS)
-                    ReDim Preserve FPSFR(UBound(FPSFR) + 1)
-                    FPSFR(UBound(FPSFR)) = FPSFS(idx)
+                Array.Reverse(runFonts, 1, UBound(runFonts))
+                For idx As Integer = 1 To UBound(runFonts)
+                    ReDim Preserve fonts(UBound(fonts) + 1)
+                    fonts(UBound(fonts)) = runFonts(idx)
                 Next
-                ReDim FPSFS(0)
+                ReDim runFonts(0)
 
             End If
 
-            PHRF1 = PHRF1 & vbLf
+            output = output & vbLf
 
-            ' RichTextBox keeps each line break as one character, so the next line starts LTR + 1
-            ' characters further on.
-            HC = HC + LTR + 1
+            ' RichTextBox keeps each line break as one character, so the next line starts
+            ' lineLength + 1 characters further on.
+            lineStart = lineStart + lineLength + 1
 
             ' The line break gets its own font entry, copied from the one before it when one
-            ' exists, so after index 0 FPSFR keeps one entry per output character.
-            ReDim Preserve FPSFR(UBound(FPSFR) + 1)
+            ' exists, so after index 0 fonts keeps one entry per output character.
+            ReDim Preserve fonts(UBound(fonts) + 1)
 
-            If UBound(FPSFR) > 1 Then
-                FPSFR(UBound(FPSFR)) = FPSFR(UBound(FPSFR) - 1)
+            If UBound(fonts) > 1 Then
+                fonts(UBound(fonts)) = fonts(UBound(fonts) - 1)
             End If
         Next
 
         ' Drops the vbLf added after the last line.
-        PHRF1 = Mid(PHRF1, 1, PHRF1.Length - 1)
+        output = Mid(output, 1, output.Length - 1)
 
-        Dim RestoreArg(2) As Object
+        Dim values(2) As Object
 
-        RestoreArg(0) = PHRF1
+        values(0) = output
 
-        ' The last FPSFR entry belongs to that dropped vbLf and is not copied.
-        Dim FPS(UBound(FPSFR) - 1) As Object
-        For i = 0 To UBound(FPSFR) - 1
-            FPS(i) = FPSFR(i)
+        ' The last fonts entry belongs to that dropped vbLf and is not copied.
+        Dim fontEntries(UBound(fonts) - 1) As Object
+        For i = 0 To UBound(fonts) - 1
+            fontEntries(i) = fonts(i)
         Next
 
-        RestoreArg(1) = FPS
+        values(1) = fontEntries
 
         ' SelectionAlignment is read from the selection the loop left behind, which is the last
         ' character it selected.
-        If TextEditor.SelectionAlignment = HorizontalAlignment.Left Then RestoreArg(2) = "Left"
-        If TextEditor.SelectionAlignment = HorizontalAlignment.Center Then RestoreArg(2) = "Center"
-        If TextEditor.SelectionAlignment = HorizontalAlignment.Right Then RestoreArg(2) = "Right"
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Left Then values(2) = "Left"
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Center Then values(2) = "Center"
+        If TextEditor.SelectionAlignment = HorizontalAlignment.Right Then values(2) = "Right"
 
-        ' RestoreArg is wrapped in a one-element array so the script gets text, font entries and
+        ' values is wrapped in a one-element array so the script gets text, font entries and
         ' alignment as a single argument.
-        Dim CMD(0) As Object
-        CMD(0) = RestoreArg
+        Dim parameters(0) As Object
+        parameters(0) = values
 
         ' A failed step leaves Err set, and the script is not run on its partial data. This is
         ' tested before LF, whose own caught failure would clear Err.
@@ -450,12 +446,12 @@ Partial Public Class Application
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Exit Sub
         End If
-        Dim SS As Object = Catia.SystemService
+        Dim systemService As Object = Catia.SystemService
 
-        Dim OK1 As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
-        Dim OK2 As String = LF("tE24MBsd9W7pcQ0mCLRz1A==", "MelveNor")
+        Dim scriptName As String = LF("hmp878SiYoLNNSTdARq4Vg==", "MelveNor")
+        Dim functionName As String = LF("tE24MBsd9W7pcQ0mCLRz1A==", "MelveNor")
 
-        SS.ExecuteScript(ScriptLibrary, catScriptLibraryTypeDirectory, OK1, OK2, CMD)
+        systemService.ExecuteScript(ScriptLibrary, catScriptLibraryTypeDirectory, scriptName, functionName, parameters)
         ' Resume Next kept going past any failed step, so Err still holds the failure.
         If Err.Number <> 0 Then
             MessageBox.Show(Err.Description, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -466,8 +462,8 @@ Partial Public Class Application
                         MessageBoxButtons.OK, MessageBoxIcon.Information)
 
         ' Drops the local references to the document and sheet COM objects.
-        DYDoc = Nothing
-        SH = Nothing
+        document = Nothing
+        sheet = Nothing
 
     End Sub
 

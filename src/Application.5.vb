@@ -11,369 +11,363 @@ Partial Public Class Application
         ' Err.Number checks stop the method early.
         On Error Resume Next
         Err.Clear()
-        Dim WB As Object
-        WB = Catia.ActiveDocument
+        Dim document As Object
+        document = Catia.ActiveDocument
         If Err.Number <> 0 Then
             MessageBox.Show(LF("0xwbnFhFia0QWmXHyrf92Je5BRfJ9w+slIarKx4iCp8=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim WS As Object
-        WS = WB.Sheets.ActiveSheet
+        Dim sheet As Object
+        sheet = document.Sheets.ActiveSheet
         If Err.Number <> 0 Then
             MessageBox.Show(LF("ksGhmWaPBSWtUV/lvDX2urqJgq8xBxNOqllok+n2vTiaBcbL96Hnrj7zpYQpTkxB", "MelveNor") & vbNewLine & LF("R71bup5u6t2rrNbXB9vNOs3FdyAXHR6GwhsaAd3Lwjdvjop1eISqdjdyZQfuVeX5", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim CT As Object
-        CT = Catia.ActiveDocument.Selection
+        Dim selection As Object
+        selection = Catia.ActiveDocument.Selection
 
         ' Exactly one selected item is required; zero or several items show a message and stop.
-        If CT.Count = 0 Then
+        If selection.Count = 0 Then
             MessageBox.Show(LF("H4XaqxwYi+q0V0YJcZ3talgmRrGzernfXn3pPaowxkjfu/yHafB4a2T15ZnGhGgXCZrzB0Tk3nvLV9OW/ZFekw==", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
-        ElseIf CT.Count > 1 Then
+        ElseIf selection.Count > 1 Then
             MessageBox.Show(LF("WzUu0xwefcPIrhxMZF2ccBSN02wdKOVBz2g6fD3/L3g=", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
         ' The item's value must have the expected type name before its text is read.
-        If TypeName(CT.Item2(1).Value) <> LF("fChJWE1UWY1na/Y9TWqd/Q==", "MelveNor") Then
+        If TypeName(selection.Item2(1).Value) <> LF("fChJWE1UWY1na/Y9TWqd/Q==", "MelveNor") Then
             MessageBox.Show(LF("wyryf1CNJbzBAbPfWA7Ruay/zgYia9tiXghiInFEHCI=", "MelveNor") & vbNewLine & LF("H4XaqxwYi+q0V0YJcZ3takrn5QmQChJQ2xlhX0xKy55mfDZtKj32SE26CXHGIlFvjyQ6zcs9PXW0Rz9oOu1aQQ==", "MelveNor"), LF("tAu/QLbkLzKFTLhc2iqraQ==", "MelveNor"), MessageBoxButtons.OK, MessageBoxIcon.Information)
             Exit Sub
         End If
-        Dim TB As Object
-        TB = CT.Item2(1).Value
-        Dim LX As String
-        LX = TB.text
-        Dim T9 As String = ""
-        Dim C6 As String = ""
-        Dim XA As String = ""
-        Dim C3 As String = ""
-        Dim S2 As String = ""
-        Dim VY As String = ""
-        Dim U3 As String = ""
-        Dim JW As Short = 0
-        Dim FB As Short = 0
-        Dim AL As Short = 0
-        ' FZ, C4 and AH are used from index 1; slot 0 stays empty, so every Reverse starts at 1
-        ' and covers UBound elements.
-        Dim FZ() As FontProperty
-        ReDim FZ(0)
-        Dim C4() As FontProperty
-        ReDim C4(0)
-        Dim AH(0) As FontProperty
-        Dim JV As FontProperty
-        JV = New FontProperty
-        Dim RX As Integer
-        Dim FE As Short
-        Dim UF As Boolean
+        Dim drawingText As Object
+        drawingText = selection.Item2(1).Value
+        Dim source As String
+        source = drawingText.text
+        Dim output As String = ""
+        Dim character As String = ""
+        Dim code As String = ""
+        Dim pendingRun As String = ""
+        Dim line As String = ""
+        Dim neighbour As String = ""
+        Dim neighbourCode As String = ""
+        ' lineFonts, fonts and runFonts are used from index 1; slot 0 stays empty, so every Reverse
+        ' starts at 1 and covers UBound elements.
+        Dim lineFonts() As FontProperty
+        ReDim lineFonts(0)
+        Dim fonts() As FontProperty
+        ReDim fonts(0)
+        Dim runFonts(0) As FontProperty
+        Dim position As Integer
+        Dim length As Short
+        Dim neighbourIsLetter As Boolean
         ' Each line is handled separately and rejoined with vbLf, so line order is kept while
         ' characters within a line are reordered.
-        Dim RU() As String = Split(LX, vbLf)
-        Dim J1 As Integer
-        For Each S2 In RU
-            LX = S2
-            FE = LX.Length
-            For RX = 1 To FE
-                ' Reads the line from its last character to its first; with FE = 5, RX = 1 reads
-                ' position 5 and RX = 5 reads position 1.
-                C6 = Mid(LX, FE - RX + 1, 1)
-                XA = CodeOf(C6)
-                If Not AnyFormCodes.Contains(XA) Then
-                    If XA = "0020" Then
-                        If C3 = "" Then
-                            T9 &= C6
+        Dim lines() As String = Split(source, vbLf)
+        Dim j As Integer
+        For Each line In lines
+            length = line.Length
+            For position = 1 To length
+                ' Reads the line from its last character to its first; with length = 5, position 1
+                ' reads character 5 and position 5 reads character 1.
+                character = Mid(line, length - position + 1, 1)
+                code = CodeOf(character)
+                If Not AnyFormCodes.Contains(code) Then
+                    If code = "0020" Then
+                        If pendingRun = "" Then
+                            output &= character
                         Else
-                            UF = False
+                            neighbourIsLetter = False
                             ' At the first character of the line there is no left neighbour, so
                             ' the space stays inside the open run.
-                            If FE - RX = 0 Then
-                                UF = False
+                            If length - position = 0 Then
+                                neighbourIsLetter = False
                             Else
-                                VY = Mid(LX, FE - RX, 1)
-                                U3 = CodeOf(VY)
-                                For J1 = 0 To AnyFormCodes.Length - 1
-                                    If U3 = AnyFormCodes(J1) Then
-                                        UF = True
+                                neighbour = Mid(line, length - position, 1)
+                                neighbourCode = CodeOf(neighbour)
+                                For j = 0 To AnyFormCodes.Length - 1
+                                    If neighbourCode = AnyFormCodes(j) Then
+                                        neighbourIsLetter = True
                                         Exit For
                                     End If
                                 Next
                             End If
-                            If UF = True Then
-                                T9 &= C3 & C6
-                                C3 = ""
+                            If neighbourIsLetter = True Then
+                                output &= pendingRun & character
+                                pendingRun = ""
                             Else
-                                ' Characters outside AnyFormCodes are prepended to C3, so once a run
-                                ' is flushed it keeps its original left-to-right order inside the
-                                ' reversed line.
-                                C3 = C6 & C3
+                                ' Characters outside AnyFormCodes are prepended to pendingRun, so
+                                ' once a run is flushed it keeps its original left-to-right order
+                                ' inside the reversed line.
+                                pendingRun = character & pendingRun
                             End If
                         End If
                     Else
-                        C3 = C6 & C3
+                        pendingRun = character & pendingRun
                     End If
                 Else
-                    If C3 <> "" Then
-                        T9 &= C3
-                        C3 = ""
+                    If pendingRun <> "" Then
+                        output &= pendingRun
+                        pendingRun = ""
                     End If
-                    If Not FixedFormCodes.Contains(XA) And Not LigatureCodes.Contains(XA) Then
-                        ' BaseLetterCodes is looked up at the index of XA in AnyFormCodes, so the
+                    If Not FixedFormCodes.Contains(code) And Not LigatureCodes.Contains(code) Then
+                        ' BaseLetterCodes is looked up at the index of code in AnyFormCodes, so the
                         ' two arrays must stay parallel in length and order.
-                        C6 = CharOf(BaseLetterCodes(Array.IndexOf(AnyFormCodes, XA)))
-                        T9 &= C6
+                        character = CharOf(BaseLetterCodes(Array.IndexOf(AnyFormCodes, code)))
+                        output &= character
                     Else
-                        If LigatureCodes.Contains(XA) Then
-                            If XA = "FDF2" Then
+                        If LigatureCodes.Contains(code) Then
+                            If code = "FDF2" Then
                                 ' This code expands to three characters; the second pass adds two
                                 ' extra font entries for it.
-                                T9 &= "لله"
+                                output &= "لله"
                             Else
-                                Select Case XA
+                                Select Case code
                                     Case "FEF5"
-                                        C6 = "آ"
+                                        character = "آ"
                                     Case "FEF6"
-                                        C6 = "آ"
+                                        character = "آ"
                                     Case "FEF7"
-                                        C6 = "أ"
+                                        character = "أ"
                                     Case "FEF8"
-                                        C6 = "أ"
+                                        character = "أ"
                                     Case "FEF9"
-                                        C6 = "إ"
+                                        character = "إ"
                                     Case "FEFA"
-                                        C6 = "إ"
+                                        character = "إ"
                                     Case "FEFB"
-                                        C6 = "ا"
+                                        character = "ا"
                                     Case "FEFC"
-                                        C6 = "ا"
+                                        character = "ا"
                                 End Select
                                 ' Each of these codes expands to two characters, lam plus the alef
                                 ' form.
-                                T9 &= "ل" & C6
+                                output &= "ل" & character
                             End If
                         Else
-                            If FixedFormCodes.Contains(XA) Then
-                                Select Case XA
+                            If FixedFormCodes.Contains(code) Then
+                                Select Case code
                                     Case "E818"
-                                        C6 = CharOf("064B")
+                                        character = CharOf("064B")
                                     Case "FC5E"
-                                        C6 = CharOf("064C")
+                                        character = CharOf("064C")
                                     Case "FC5F"
-                                        C6 = CharOf("064D")
+                                        character = CharOf("064D")
                                     Case "FC60"
-                                        C6 = CharOf("064E")
+                                        character = CharOf("064E")
                                     Case "FC61"
-                                        C6 = CharOf("064F")
+                                        character = CharOf("064F")
                                     Case "FC62"
-                                        C6 = CharOf("0650")
+                                        character = CharOf("0650")
                                     Case "E82A"
-                                        C6 = CharOf("E823")
+                                        character = CharOf("E823")
                                     Case "E82B"
-                                        C6 = CharOf("E824")
+                                        character = CharOf("E824")
                                     Case "E82D"
-                                        C6 = CharOf("E827")
+                                        character = CharOf("E827")
                                     Case "E828"
-                                        C6 = CharOf("E820")
+                                        character = CharOf("E820")
                                     Case "E829"
-                                        C6 = CharOf("E821")
+                                        character = CharOf("E821")
                                     Case "E82C"
-                                        C6 = CharOf("E826")
+                                        character = CharOf("E826")
                                 End Select
                                 ' The 0651 code is written before the mapped mark, so each of
                                 ' these codes also yields two characters.
-                                T9 &= CharOf("0651") & C6
+                                output &= CharOf("0651") & character
                             End If
                         End If
                     End If
                 End If
             Next
-            If C3 <> "" Then
-                T9 &= C3
-                C3 = ""
+            If pendingRun <> "" Then
+                output &= pendingRun
+                pendingRun = ""
             End If
-            T9 &= vbLf
+            output &= vbLf
         Next
         ' Removes the vbLf added after the last line; an empty text leaves a single vbLf, so the
         ' length is never zero here.
-        T9 = Mid(T9, 1, T9.Length - 1)
-        TextEditor.Text = T9
-        ' Second pass: FZ must end up with one entry per character of TextEditor.Text, in the same
-        ' order, because C4(RX) styles character RX - 1.
-        LX = TB.Text
-        FE = LX.Length
-        For RX = 1 To FE
-            C6 = Mid(LX, RX, 1)
-            If C6 <> vbLf Then
-                XA = CodeOf(C6)
-                If Not AnyFormCodes.Contains(XA) Then
-                    If XA = "0020" Then
-                        If C3 = "" Then
-                            T9 &= C6
-                            ReDim Preserve FZ(UBound(FZ) + 1)
-                            FZ(UBound(FZ)) = KS(TB, RX)
+        output = Mid(output, 1, output.Length - 1)
+        TextEditor.Text = output
+        ' Second pass: lineFonts must end up with one entry per character of TextEditor.Text, in the
+        ' same order, because fonts(position) styles character position - 1.
+        source = drawingText.Text
+        length = source.Length
+        For position = 1 To length
+            character = Mid(source, position, 1)
+            If character <> vbLf Then
+                code = CodeOf(character)
+                If Not AnyFormCodes.Contains(code) Then
+                    If code = "0020" Then
+                        If pendingRun = "" Then
+                            output &= character
+                            ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                            lineFonts(UBound(lineFonts)) = KS(drawingText, position)
                         Else
-                            If RX > 1 Then
-                                UF = False
-                                VY = Mid(LX, RX - 1, 1)
-                                U3 = CodeOf(VY)
-                                For J1 = 0 To AnyFormCodes.Length - 1
-                                    If U3 = AnyFormCodes(J1) Then
-                                        UF = True
+                            If position > 1 Then
+                                neighbourIsLetter = False
+                                neighbour = Mid(source, position - 1, 1)
+                                neighbourCode = CodeOf(neighbour)
+                                For j = 0 To AnyFormCodes.Length - 1
+                                    If neighbourCode = AnyFormCodes(j) Then
+                                        neighbourIsLetter = True
                                         Exit For
                                     End If
                                 Next
-                                If UF = True Then
-                                    T9 &= C3 & C6
-                                    C3 = ""
-                                    Array.Reverse(AH, 1, UBound(AH))
-                                    For IX As Integer = 1 To UBound(AH)
-                                        ReDim Preserve FZ(UBound(FZ) + 1)
-                                        FZ(UBound(FZ)) = AH(IX)
+                                If neighbourIsLetter = True Then
+                                    output &= pendingRun & character
+                                    pendingRun = ""
+                                    Array.Reverse(runFonts, 1, UBound(runFonts))
+                                    For idx As Integer = 1 To UBound(runFonts)
+                                        ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                                        lineFonts(UBound(lineFonts)) = runFonts(idx)
                                     Next
-                                    ReDim AH(0)
-                                    ReDim Preserve FZ(UBound(FZ) + 1)
-                                    FZ(UBound(FZ)) = KS(TB, RX)
+                                    ReDim runFonts(0)
+                                    ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                                    lineFonts(UBound(lineFonts)) = KS(drawingText, position)
                                 Else
-                                    C3 = C6 & C3
-                                    ReDim Preserve AH(UBound(AH) + 1)
+                                    pendingRun = character & pendingRun
+                                    ReDim Preserve runFonts(UBound(runFonts) + 1)
                                     ' A space with more of the run after it keeps its place, as in
                                     ' the first pass. A space that ends the run was written before
-                                    ' the run there, so AH is shifted up by one and its entry goes
-                                    ' in at AH(1), the front of the run.
-                                    U3 = CodeOf(Mid(LX, RX + 1).TrimStart(" "c) & vbLf)
-                                    If U3 = "000A" Or AnyFormCodes.Contains(U3) Then
-                                        For IX As Integer = UBound(AH) To 1 Step -1
-                                            AH(IX) = AH(IX - 1)
+                                    ' the run there, so runFonts is shifted up by one and its entry
+                                    ' goes in at runFonts(1), the front of the run.
+                                    neighbourCode = CodeOf(Mid(source, position + 1).TrimStart(" "c) & vbLf)
+                                    If neighbourCode = "000A" Or AnyFormCodes.Contains(neighbourCode) Then
+                                        For idx As Integer = UBound(runFonts) To 1 Step -1
+                                            runFonts(idx) = runFonts(idx - 1)
                                         Next
-                                        AH(1) = KS(TB, RX)
+                                        runFonts(1) = KS(drawingText, position)
                                     Else
-                                        AH(UBound(AH)) = KS(TB, RX)
+                                        runFonts(UBound(runFonts)) = KS(drawingText, position)
                                     End If
                                 End If
                             End If
                         End If
                     Else
-                        C3 = C6 & C3
-                        ReDim Preserve AH(UBound(AH) + 1)
-                        AH(UBound(AH)) = KS(TB, RX)
+                        pendingRun = character & pendingRun
+                        ReDim Preserve runFonts(UBound(runFonts) + 1)
+                        runFonts(UBound(runFonts)) = KS(drawingText, position)
                     End If
                 Else
-                    If C3 <> "" Then
-                        T9 &= C3
-                        C3 = ""
-                        Array.Reverse(AH, 1, UBound(AH))
-                        For IX As Integer = 1 To UBound(AH)
-                            ReDim Preserve FZ(UBound(FZ) + 1)
-                            FZ(UBound(FZ)) = AH(IX)
+                    If pendingRun <> "" Then
+                        output &= pendingRun
+                        pendingRun = ""
+                        Array.Reverse(runFonts, 1, UBound(runFonts))
+                        For idx As Integer = 1 To UBound(runFonts)
+                            ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                            lineFonts(UBound(lineFonts)) = runFonts(idx)
                         Next
-                        ReDim AH(0)
+                        ReDim runFonts(0)
                     End If
                     ' The entry just added is copied once for every extra character the first pass
                     ' produced for this code (one extra here, two for FDF2), so the counts stay
                     ' equal.
-                    ReDim Preserve FZ(UBound(FZ) + 1)
-                    FZ(UBound(FZ)) = KS(TB, RX)
-                    If FixedFormCodes.Contains(XA) Then
-                        If XA = "E818" Or XA = "FC5E" Or XA = "FC5F" Or XA = "FC60" Or XA = "FC61" Or XA = "FC62" Or XA = "E82A" Or XA = "E82B" Or XA = "E82D" Or XA = "E828" Or XA = "E829" Or XA = "E82C" Then
-                            ReDim Preserve FZ(UBound(FZ) + 1)
-                            FZ(UBound(FZ)) = FZ(UBound(FZ) - 1)
+                    ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                    lineFonts(UBound(lineFonts)) = KS(drawingText, position)
+                    If FixedFormCodes.Contains(code) Then
+                        If code = "E818" Or code = "FC5E" Or code = "FC5F" Or code = "FC60" Or code = "FC61" Or code = "FC62" Or code = "E82A" Or code = "E82B" Or code = "E82D" Or code = "E828" Or code = "E829" Or code = "E82C" Then
+                            ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                            lineFonts(UBound(lineFonts)) = lineFonts(UBound(lineFonts) - 1)
                         End If
                     End If
-                    If LigatureCodes.Contains(XA) Then
-                        If XA = "FDF2" Then
-                            ReDim Preserve FZ(UBound(FZ) + 1)
-                            FZ(UBound(FZ)) = FZ(UBound(FZ) - 1)
-                            ReDim Preserve FZ(UBound(FZ) + 1)
-                            FZ(UBound(FZ)) = FZ(UBound(FZ) - 1)
+                    If LigatureCodes.Contains(code) Then
+                        If code = "FDF2" Then
+                            ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                            lineFonts(UBound(lineFonts)) = lineFonts(UBound(lineFonts) - 1)
+                            ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                            lineFonts(UBound(lineFonts)) = lineFonts(UBound(lineFonts) - 1)
                         End If
-                        If XA = "FEF5" Or XA = "FEF6" Or XA = "FEF7" Or XA = "FEF8" Or XA = "FEF9" Or XA = "FEFA" Or XA = "FEFB" Or XA = "FEFC" Then
-                            ReDim Preserve FZ(UBound(FZ) + 1)
-                            FZ(UBound(FZ)) = FZ(UBound(FZ) - 1)
+                        If code = "FEF5" Or code = "FEF6" Or code = "FEF7" Or code = "FEF8" Or code = "FEF9" Or code = "FEFA" Or code = "FEFB" Or code = "FEFC" Then
+                            ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                            lineFonts(UBound(lineFonts)) = lineFonts(UBound(lineFonts) - 1)
                         End If
                     End If
                 End If
             Else
-                If C3 <> "" Then
-                    T9 &= C3
-                    C3 = ""
-                    Array.Reverse(AH, 1, UBound(AH))
-                    For IX As Integer = 1 To UBound(AH)
-                        ReDim Preserve FZ(UBound(FZ) + 1)
-                        FZ(UBound(FZ)) = AH(IX)
+                If pendingRun <> "" Then
+                    output &= pendingRun
+                    pendingRun = ""
+                    Array.Reverse(runFonts, 1, UBound(runFonts))
+                    For idx As Integer = 1 To UBound(runFonts)
+                        ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                        lineFonts(UBound(lineFonts)) = runFonts(idx)
                     Next
-                    ReDim AH(0)
+                    ReDim runFonts(0)
                 End If
-                ' Reversing the whole line's entries matches the right-to-left reading of the
-                ' first pass. Runs were reversed before being added to FZ, so they come back in
+                ' Reversing the whole line's entries matches the right-to-left reading of the first
+                ' pass. Runs were reversed before being added to lineFonts, so they come back in
                 ' their original order.
-                Array.Reverse(FZ, 1, UBound(FZ))
-                For IX As Integer = 1 To UBound(FZ)
-                    ReDim Preserve C4(UBound(C4) + 1)
-                    C4(UBound(C4)) = FZ(IX)
+                Array.Reverse(lineFonts, 1, UBound(lineFonts))
+                For idx As Integer = 1 To UBound(lineFonts)
+                    ReDim Preserve fonts(UBound(fonts) + 1)
+                    fonts(UBound(fonts)) = lineFonts(idx)
                 Next
-                ReDim FZ(0)
+                ReDim lineFonts(0)
                 ' Leaves an empty slot for the vbLf, so later indices still line up with TextEditor
                 ' characters.
-                ReDim Preserve C4(UBound(C4) + 1)
+                ReDim Preserve fonts(UBound(fonts) + 1)
             End If
         Next
-        If C3 <> "" Then
-            T9 &= C3
-            C3 = ""
-            Array.Reverse(AH, 1, UBound(AH))
-            For IX As Integer = 1 To UBound(AH)
-                ReDim Preserve FZ(UBound(FZ) + 1)
-                FZ(UBound(FZ)) = AH(IX)
+        If pendingRun <> "" Then
+            output &= pendingRun
+            pendingRun = ""
+            Array.Reverse(runFonts, 1, UBound(runFonts))
+            For idx As Integer = 1 To UBound(runFonts)
+                ReDim Preserve lineFonts(UBound(lineFonts) + 1)
+                lineFonts(UBound(lineFonts)) = runFonts(idx)
             Next
-            ReDim AH(0)
+            ReDim runFonts(0)
         End If
-        Array.Reverse(FZ, 1, UBound(FZ))
-        For IX As Integer = 1 To UBound(FZ)
-            ReDim Preserve C4(UBound(C4) + 1)
-            C4(UBound(C4)) = FZ(IX)
+        Array.Reverse(lineFonts, 1, UBound(lineFonts))
+        For idx As Integer = 1 To UBound(lineFonts)
+            ReDim Preserve fonts(UBound(fonts) + 1)
+            fonts(UBound(fonts)) = lineFonts(idx)
         Next
         ' Resets the base font but keeps the current size.
         TextEditor.Font = New System.Drawing.Font("Microsoft Sans Serif", TextEditor.SelectionFont.Size)
-        For RX = 1 To UBound(C4)
-            TextEditor.SelectionStart = RX - 1
+        For position = 1 To UBound(fonts)
+            TextEditor.SelectionStart = position - 1
             TextEditor.SelectionLength = 1
-            ' The newline's empty slot in C4 is never read.
+            ' The newline's empty slot in fonts is never read.
             If TextEditor.SelectedText <> vbLf Then
 
                 ' Starts as Regular (0); each flag is toggled at most once, so Xor acts as Or.
-                Dim FG As FontStyle = Nothing
+                Dim style As FontStyle = Nothing
                 ' The flags are compared as the string "1".
-                If C4(RX).XC = "1" Then
-                    FG = FG Xor FontStyle.Bold
+                If fonts(position).XC = "1" Then
+                    style = style Xor FontStyle.Bold
                 End If
-                If C4(RX).FV = "1" Then
-                    FG = FG Xor FontStyle.Italic
+                If fonts(position).FV = "1" Then
+                    style = style Xor FontStyle.Italic
                 End If
-                If C4(RX).UP = "1" Then
-                    FG = FG Xor FontStyle.Underline
+                If fonts(position).UP = "1" Then
+                    style = style Xor FontStyle.Underline
                 End If
 
-                Dim RP As System.Drawing.Font
-                RP = New System.Drawing.Font(C4(RX).BM, C4(RX).RF, FG)
-                TextEditor.SelectionFont = RP
+                Dim characterFont As System.Drawing.Font
+                characterFont = New System.Drawing.Font(fonts(position).BM, fonts(position).RF, style)
+                TextEditor.SelectionFont = characterFont
             End If
         Next
-        Dim GSC As Object
-        GSC = TB.GetParameterOnSubString(13, 1, 1)
+        Dim alignment As Object
+        alignment = drawingText.GetParameterOnSubString(13, 1, 1)
         TextEditor.SelectAll()
         ' Only 0, 1 and 2 map to an alignment; any other value leaves the alignment unchanged.
-        If GSC = 0 Then
+        If alignment = 0 Then
             TextEditor.SelectionAlignment = HorizontalAlignment.Left
-        ElseIf GSC = 1 Then
+        ElseIf alignment = 1 Then
             TextEditor.SelectionAlignment = HorizontalAlignment.Center
-        ElseIf GSC = 2 Then
+        ElseIf alignment = 2 Then
             TextEditor.SelectionAlignment = HorizontalAlignment.Right
         End If
         ' Leaves the caret at the end with nothing selected.
         TextEditor.SelectionStart = TextEditor.Text.Length
         TextEditor.SelectionLength = 0
         ' Drops the object references once the work is done.
-        WB = Nothing
-        WS = Nothing
-        CT = Nothing
-        TB = Nothing
+        document = Nothing
+        sheet = Nothing
+        selection = Nothing
+        drawingText = Nothing
     End Sub
 End Class
