@@ -21,23 +21,11 @@ Partial Public Class Application
             ' SelectionFont is Nothing when the selection spans more than one font, so the name
             ' and size boxes are cleared instead.
             If Not TextEditor.SelectionFont Is Nothing Then
-                If Not TextEditor.SelectionFont.Bold Then
-                    BoldButton.Checked = False
-                Else
-                    BoldButton.Checked = True
-                End If
+                BoldButton.Checked = TextEditor.SelectionFont.Bold
 
-                If Not TextEditor.SelectionFont.Italic Then
-                    ItalicButton.Checked = False
-                Else
-                    ItalicButton.Checked = True
-                End If
+                ItalicButton.Checked = TextEditor.SelectionFont.Italic
 
-                If Not TextEditor.SelectionFont.Underline Then
-                    UnderlineButton.Checked = False
-                Else
-                    UnderlineButton.Checked = True
-                End If
+                UnderlineButton.Checked = TextEditor.SelectionFont.Underline
 
                 ' Font list items carry a " (TrueType)" or " (OpenType)" suffix. For example,
                 ' "Arial" is shown as "Arial (TrueType)" when that item exists; otherwise the bare
@@ -94,34 +82,19 @@ Partial Public Class Application
             Select Case e.KeyCode
                 Case Keys.B
                     BoldButton.PerformClick()
-                    If TextEditor.SelectionFont Is Nothing Then
-                    ElseIf Not TextEditor.SelectionFont.Bold Then
-                        BoldButton.Checked = False
-                    Else
-                        BoldButton.Checked = True
-                    End If
+                    If TextEditor.SelectionFont IsNot Nothing Then BoldButton.Checked = TextEditor.SelectionFont.Bold
                     e.SuppressKeyPress = True
 
                 Case Keys.I
                     ItalicButton.PerformClick()
 
-                    If TextEditor.SelectionFont Is Nothing Then
-                    ElseIf Not TextEditor.SelectionFont.Italic Then
-                        ItalicButton.Checked = False
-                    Else
-                        ItalicButton.Checked = True
-                    End If
+                    If TextEditor.SelectionFont IsNot Nothing Then ItalicButton.Checked = TextEditor.SelectionFont.Italic
                     e.SuppressKeyPress = True
 
                 Case Keys.U
                     UnderlineButton.PerformClick()
 
-                    If TextEditor.SelectionFont Is Nothing Then
-                    ElseIf Not TextEditor.SelectionFont.Underline Then
-                        UnderlineButton.Checked = False
-                    Else
-                        UnderlineButton.Checked = True
-                    End If
+                    If TextEditor.SelectionFont IsNot Nothing Then UnderlineButton.Checked = TextEditor.SelectionFont.Underline
                     e.SuppressKeyPress = True
 
                 Case Keys.L
@@ -315,11 +288,7 @@ Partial Public Class Application
     End Sub
 
     Private Sub SymbolsButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SymbolsButton.Click
-        If SymbolPanel.Visible = False Then
-            SymbolPanel.Visible = True
-        Else
-            SymbolPanel.Visible = False
-        End If
+        SymbolPanel.Visible = Not SymbolPanel.Visible
     End Sub
 
     ''' <summary>
@@ -330,8 +299,7 @@ Partial Public Class Application
     ''' </summary>
     Private Sub OpenButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenButton.Click
         OpenFile()
-        If CurrentFile Is "" Then
-        Else
+        If CurrentFile <> "" Then
             Dim title As String = Path.GetFileNameWithoutExtension(CurrentFile)
             If Not FileNameList.Items.Contains(CurrentFile) Then
                 FileTitleBox.Items.Add(title)
@@ -351,7 +319,7 @@ Partial Public Class Application
 
 
             Dim fileName As String = ChooseFileToOpen()
-            If Not Object.Equals(fileName, "") Then
+            If fileName <> "" Then
 
                 Try
                     ' Setting Rtf throws when the file is not valid RTF, so the same bytes are
@@ -430,9 +398,7 @@ Partial Public Class Application
                 TextEditor.Modified = False
 
                 ' Registers the saved file in the same parallel lists as OpenButton_Click.
-                If CurrentFile Is "" Then
-                Else
-
+                If CurrentFile <> "" Then
                     Dim title As String = Path.GetFileNameWithoutExtension(CurrentFile)
                     If Not FileNameList.Items.Contains(CurrentFile) Then
                         FileTitleBox.Items.Add(title)
